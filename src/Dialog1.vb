@@ -7,6 +7,7 @@ Imports Lucene.Net.Analysis.Snowball
 Imports Lucene.Net.Index
 Imports Lucene.Net.Store
 Imports Lucene.Net
+Imports Lucene.Net.Util
 
 ''' <summary>
 ''' Builds the search indexes from Access databases and older indexes. Each button rebuilds one
@@ -78,10 +79,10 @@ Public Class Dialog1
 
        analyzer= New MassiveAnalyzer.CIAIAnalyser
 
-        ' Passing True as the create argument deletes any existing index in this folder. Button3
+        ' OpenMode.CREATE deletes any existing index in this folder. Button3
         ' also rebuilds epXdataST (lucenePath_standard), so whichever runs last decides its
         ' contents.
-        writer = New IndexWriter(index_dir, analyzer, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
 
         Dim doc As Document
@@ -103,10 +104,10 @@ Public Class Dialog1
             rs.MoveNext()
         End While
 
-        ' Optimize merges the segments before Close. The new index is only complete on disk once
-        ' Close returns.
-        writer.Optimize()
-        writer.Close()
+        ' ForceMerge merges the segments before Dispose. The new index is only complete on disk once
+        ' Dispose returns.
+        writer.ForceMerge(1)
+        writer.Dispose()
 
         MsgBox("Base de datos Lucene creada correctamente")
 
@@ -147,9 +148,9 @@ Public Class Dialog1
 
         ' SnowballAnalyzer with "Spanish" applies Spanish stemming and removes the words in
         ' STOP_WORDS_RV. Searches on this index must use the same analyzer to match its terms.
-        analyzer = New SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS_RV)
+        analyzer = New SnowballAnalyzer(LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS_RV)
 
-        writer = New IndexWriter(index_dir, analyzer, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
         'Indexar base en localhost
         'En local host hay que indexar sin stemmer
@@ -165,7 +166,7 @@ Public Class Dialog1
 
         ' This is the index without stemming, as the comment above requires. It receives exactly
         ' the same documents as the stemmed one.
-        writer_localhost = New IndexWriter(index_dir_localhost, analyzer_standard, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer_localhost = New IndexWriter(index_dir_localhost, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer_standard) With {.OpenMode = OpenMode.CREATE})
 
         '###############################
 
@@ -213,10 +214,10 @@ Public Class Dialog1
 
             Next
         Next
-        writer.Optimize()
-        writer.Close()
-        writer_localhost.Optimize()
-        writer_localhost.Close()
+        writer.ForceMerge(1)
+        writer.Dispose()
+        writer_localhost.ForceMerge(1)
+        writer_localhost.Dispose()
         MsgBox("Base de datos Lucene creada correctamente")
     End Sub
 
@@ -252,8 +253,8 @@ Public Class Dialog1
 
         '********************************************************
 
-        analyzer = New SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS_RV)
-        writer = New IndexWriter(index_dir, analyzer, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        analyzer = New SnowballAnalyzer(LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS_RV)
+        writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
 
         ' This is the same folder Button1 writes to. Both recreate it, so the later run replaces
@@ -264,7 +265,7 @@ Public Class Dialog1
         Dim analyzer_standard As MassiveAnalyzer.CIAIAnalyser
         analyzer_standard = New MassiveAnalyzer.CIAIAnalyser
 
-        writer_localhost = New IndexWriter(index_dir_localhost, analyzer_standard, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer_localhost = New IndexWriter(index_dir_localhost, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer_standard) With {.OpenMode = OpenMode.CREATE})
 
         Dim lucene_index As DirectoryInfo = New DirectoryInfo(lucenepath_antigua_ep)
         Dim index_dir2 As Store.Directory = Store.FSDirectory.Open(lucene_index)
@@ -272,7 +273,7 @@ Public Class Dialog1
 
         ' The old index is opened read-only. Documents are read by number, so the ranges below
         ' depend on its numbering.
-        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2, True)
+        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
         m_Document = New Document
         For doc = 0 To 2142
@@ -281,14 +282,14 @@ Public Class Dialog1
 
             Dim textToWrite As String = ""
 
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 ' The field values of the old index end with €. If it is missing, IndexOf returns
                 ' -1 and Substring throws, which stops the whole build.
                 If objField.name = "CAPITULO" Then
                     'capitulo
-                    chapter_text = objField.StringValue
+                    chapter_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     chapter_text = chapter_text.Substring(0, chapter_text.IndexOf("€"))
                     If chapter_text.IndexOf("<footnote>") > -1 Then
@@ -341,7 +342,7 @@ Public Class Dialog1
 
                 ElseIf objField.name = "LIBRO" Then
                     'book_name
-                    book_text = objField.StringValue
+                    book_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     book_text = book_text.Substring(0, book_text.IndexOf("€"))
                     If book_text = "CONSEJOS PARA LOS MAESTROSPADRES Y ALUMNOSacerca de laEDUCACIÓN CRISTIANA " Then
@@ -382,11 +383,11 @@ Public Class Dialog1
 
                 ElseIf objField.name = "SUBCAPITULO" Then
                     'Subcapitulo
-                    textToWrite += "<strong>" & objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
+                    textToWrite += "<strong>" & objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
 
                 ElseIf objField.name = "PARRAFO" Then
                   
-                    textToWrite += objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & vbCrLf & vbCrLf
+                    textToWrite += objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & vbCrLf & vbCrLf
                 End If
 
             Next
@@ -449,12 +450,12 @@ Public Class Dialog1
         For doc = 2212 To 4351
             ReaderDoc = ir.Document(doc)
             Dim textToWrite As String = ""
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 If objField.name = "CAPITULO" Then
                     'capitulo
-                    chapter_text = objField.StringValue
+                    chapter_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     chapter_text = chapter_text.Substring(0, chapter_text.IndexOf("€"))
                     If chapter_text.IndexOf("<footnote>") > -1 Then
@@ -498,7 +499,7 @@ Public Class Dialog1
 
                 ElseIf objField.name = "LIBRO" Then
                     'book_name
-                    book_text = objField.StringValue
+                    book_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     book_text = book_text.Substring(0, book_text.IndexOf("€"))
                     If book_text = "CONSEJOS PARA LOS MAESTROSPADRES Y ALUMNOSacerca de laEDUCACIÓN CRISTIANA " Then
@@ -534,10 +535,10 @@ Public Class Dialog1
 
                 ElseIf objField.name = "SUBCAPITULO" Then
                     'Subcapitulo
-                    textToWrite += "<strong>" & objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
+                    textToWrite += "<strong>" & objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
 
                 ElseIf objField.name = "PARRAFO" Then
-                    textToWrite += objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & vbCrLf & vbCrLf
+                    textToWrite += objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & vbCrLf & vbCrLf
                 End If
 
             Next
@@ -585,12 +586,12 @@ Public Class Dialog1
         For doc = 4421 To 7154
             ReaderDoc = ir.Document(doc)
             Dim textToWrite As String = ""
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 If objField.name = "CAPITULO" Then
                     'capitulo
-                    chapter_text = objField.StringValue
+                    chapter_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     chapter_text = chapter_text.Substring(0, chapter_text.IndexOf("€"))
                     If chapter_text.IndexOf("<footnote>") > -1 Then
@@ -634,7 +635,7 @@ Public Class Dialog1
 
                 ElseIf objField.name = "LIBRO" Then
                     'book_name
-                    book_text = objField.StringValue
+                    book_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     book_text = book_text.Substring(0, book_text.IndexOf("€"))
                     If book_text = "CONSEJOS PARA LOS MAESTROSPADRES Y ALUMNOSacerca de laEDUCACIÓN CRISTIANA " Then
@@ -670,10 +671,10 @@ Public Class Dialog1
 
                 ElseIf objField.name = "SUBCAPITULO" Then
                     'Subcapitulo
-                    textToWrite += "<strong>" & objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
+                    textToWrite += "<strong>" & objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
 
                 ElseIf objField.name = "PARRAFO" Then
-                    textToWrite += objField.StringValue.Substring(0, objField.StringValue.IndexOf("€")) & vbCrLf & vbCrLf
+                    textToWrite += objField.GetStringValue().Substring(0, objField.GetStringValue().IndexOf("€")) & vbCrLf & vbCrLf
                 End If
 
             Next
@@ -762,11 +763,11 @@ Public Class Dialog1
 
         End While
 
-        writer.Optimize()
-        writer_localhost.Optimize()
+        writer.ForceMerge(1)
+        writer_localhost.ForceMerge(1)
 
-        writer.Close()
-        writer_localhost.Close()
+        writer.Dispose()
+        writer_localhost.Dispose()
 
         MsgBox("Base de datos creada correctamente")
 
@@ -803,8 +804,8 @@ Public Class Dialog1
 
         '********************************************************
 
-        analyzer = New SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS_RV)
-        writer = New IndexWriter(index_dir, analyzer, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        analyzer = New SnowballAnalyzer(LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS_RV)
+        writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
         lucene_dir2 = New DirectoryInfo(lucenePath_dba_standard)
         index_dir_localhost = Store.FSDirectory.Open(lucene_dir2)
@@ -812,13 +813,13 @@ Public Class Dialog1
         Dim analyzer_standard As MassiveAnalyzer.CIAIAnalyser
         analyzer_standard = New MassiveAnalyzer.CIAIAnalyser
 
-        writer_localhost = New IndexWriter(index_dir_localhost, analyzer_standard, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer_localhost = New IndexWriter(index_dir_localhost, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer_standard) With {.OpenMode = OpenMode.CREATE})
 
         Dim lucene_index As DirectoryInfo = New DirectoryInfo(lucenepath_antigua_dba)
         Dim index_dir2 As Store.Directory = Store.FSDirectory.Open(lucene_index)
 
 
-        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2, True)
+        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
         m_Document = New Document
         ' Documents 0 to 3 are the introduction. Their book title is fixed regardless of the LIBRO
@@ -829,12 +830,12 @@ Public Class Dialog1
 
             Dim textToWrite As String = ""
 
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 If objField.name = "CAPITULO" Then
                     'capitulo
-                    chapter_text = objField.StringValue
+                    chapter_text = objField.GetStringValue()
                     'En el texto aparece siempre este carecter al final 
                     chapter_text = chapter_text.Substring(0, chapter_text.IndexOf("€"))
                     If chapter_text.IndexOf("<footnote>") > -1 Then
@@ -874,17 +875,17 @@ Public Class Dialog1
                     book_text = "Introducción e instrucciones de uso"
                 ElseIf objField.name = "SUBCAPITULO" Or objField.name = "TEMA" Then
                     'Subcapitulo
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     ' The € position is taken from the tab-replaced copy but applied to the
                     ' original string. Replacing a tab with a space keeps the length, so both
                     ' positions are the same. If there is no €, IndexOf gives -1 and Substring
                     ' throws.
-                    textToWrite += vbCrLf & "<strong>" & objField.StringValue.Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
+                    textToWrite += vbCrLf & "<strong>" & objField.GetStringValue().Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
                     page_text = ""
 
                 ElseIf objField.name = "PARRAFO" Then
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     page_text = System.Text.RegularExpressions.Regex.Replace(page_text, "\s{2,}", " ")
                     If (page_text.IndexOf("  ") <> -1) Then
@@ -947,13 +948,13 @@ Public Class Dialog1
         For doc = 4 To ir.NumDocs - 1
             ReaderDoc = ir.Document(doc)
             Dim textToWrite As String = ""
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 ' This is only trimmed, not remapped like the titles of the writings. The € still
                 ' has to be present.
                 If objField.name = "DICLetterTitle" Then
-                    book_text = objField.StringValue
+                    book_text = objField.GetStringValue()
                     book_text = book_text.Substring(0, book_text.IndexOf("€"))
                     If (book_text.IndexOf(" ") = 0) Then
                         book_text = book_text.Substring(1)
@@ -963,7 +964,7 @@ Public Class Dialog1
                     End If
 
                 ElseIf objField.name = "DICTitleDefinition" Then
-                    chapter_text = objField.StringValue
+                    chapter_text = objField.GetStringValue()
                     chapter_text = chapter_text.Substring(0, chapter_text.IndexOf("€"))
                     chapter_text = System.Text.RegularExpressions.Regex.Replace(chapter_text, "\s{2,}", " ")
                     If (chapter_text.IndexOf("   ") <> -1) Then
@@ -992,23 +993,23 @@ Public Class Dialog1
                     chapter_text = chapter_text.Replace("""", "&quot;")
                 ElseIf objField.name = "DICSUBTitleDefinition" Then
                     'Subcapitulo
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     ' Same reasoning as in the other subtitle branches: the tab replacement does
                     ' not change the length, so the € position in page_text is also valid for
-                    ' objField.StringValue.
-                    textToWrite += vbCrLf & "#INDEF#" & objField.StringValue.Substring(0, page_text.IndexOf("€")) & "#OUTDEF#" & vbCrLf & vbCrLf
+                    ' objField.GetStringValue().
+                    textToWrite += vbCrLf & "#INDEF#" & objField.GetStringValue().Substring(0, page_text.IndexOf("€")) & "#OUTDEF#" & vbCrLf & vbCrLf
                     page_text = ""
 
                 ElseIf objField.name = "DICTList" Then
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     ' List items are followed by a single line break, unlike paragraphs and
                     ' subtitles.
-                    textToWrite += vbCrLf & "<strong>" & objField.StringValue.Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf
+                    textToWrite += vbCrLf & "<strong>" & objField.GetStringValue().Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf
                     page_text = ""
                 ElseIf objField.name = "PARRAFO" Then
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     page_text = System.Text.RegularExpressions.Regex.Replace(page_text, "\s{2,}", " ")
                     If (page_text.IndexOf("  ") <> -1) Then
@@ -1059,11 +1060,11 @@ Public Class Dialog1
 
         Next
 
-        writer.Optimize()
-        writer_localhost.Optimize()
+        writer.ForceMerge(1)
+        writer_localhost.ForceMerge(1)
 
-        writer.Close()
-        writer_localhost.Close()
+        writer.Dispose()
+        writer_localhost.Dispose()
 
 
         ' The StreamWriter overwrites dba_xml and writes UTF-8, which keeps the accented titles.
@@ -1076,11 +1077,11 @@ Public Class Dialog1
         Dim chapterText As String = ""
 
         ' The outline is built from the stemmed index after its writer was closed. Reading it
-        ' before Close would not see the new documents.
+        ' before Dispose would not see the new documents.
         lucene_index = New DirectoryInfo(lucenePath_dba)
         index_dir2 = Store.FSDirectory.Open(lucene_index)
 
-        Dim reader As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2, True)
+        Dim reader As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
         ' bdid is the document number in the index that was just rebuilt. It matches the order of
         ' AddDocument because the index was created empty, only added to and then optimized.
@@ -1142,8 +1143,8 @@ Public Class Dialog1
 
         '********************************************************
 
-        analyzer = New SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS_RV)
-        writer = New IndexWriter(index_dir, analyzer, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        analyzer = New SnowballAnalyzer(LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS_RV)
+        writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
         lucene_dir2 = New DirectoryInfo(lucenePath_cba_standard)
         index_dir_localhost = Store.FSDirectory.Open(lucene_dir2)
@@ -1151,12 +1152,12 @@ Public Class Dialog1
         Dim analyzer_standard As MassiveAnalyzer.CIAIAnalyser
         analyzer_standard = New MassiveAnalyzer.CIAIAnalyser
 
-        writer_localhost = New IndexWriter(index_dir_localhost, analyzer_standard, True, IndexWriter.MaxFieldLength.UNLIMITED)
+        writer_localhost = New IndexWriter(index_dir_localhost, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer_standard) With {.OpenMode = OpenMode.CREATE})
 
         Dim lucene_index As DirectoryInfo = New DirectoryInfo(lucenepath_antigua_cba)
         Dim index_dir2 As Store.Directory = Store.FSDirectory.Open(lucene_index)
 
-        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2, True)
+        Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
         m_Document = New Document
 
@@ -1168,7 +1169,7 @@ Public Class Dialog1
 
             Dim textToWrite As String = ""
 
-            For Each objField In ReaderDoc.GetFields()
+            For Each objField In ReaderDoc.Fields
 
 
                 If objField.name = "CAPITULO" Then
@@ -1180,7 +1181,7 @@ Public Class Dialog1
 
                 ElseIf objField.name = "SECCION" Then
                     ' Seccion
-                    section_text = objField.StringValue
+                    section_text = objField.GetStringValue()
 
 
                     section_text = section_text.Substring(0, section_text.IndexOf("€"))
@@ -1236,12 +1237,12 @@ Public Class Dialog1
                     End If
                 ElseIf objField.name = "SUBCAPITULO" Or objField.name = "TEMA" Then
                     'Subcapitulo
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
-                    textToWrite += vbCrLf & "<strong>" & objField.StringValue.Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
+                    textToWrite += vbCrLf & "<strong>" & objField.GetStringValue().Substring(0, page_text.IndexOf("€")) & "</strong>" & vbCrLf & vbCrLf
                     page_text = ""
                 ElseIf objField.name = "PARRAFO" Then
-                    page_text = objField.StringValue
+                    page_text = objField.GetStringValue()
                     page_text = page_text.Replace(vbTab, " ")
                     page_text = System.Text.RegularExpressions.Regex.Replace(page_text, "\s{2,}", " ")
                     If (page_text.IndexOf("  ") <> -1) Then
@@ -1298,11 +1299,11 @@ Public Class Dialog1
 
         Next
 
-        writer.Optimize()
-        writer_localhost.Optimize()
+        writer.ForceMerge(1)
+        writer_localhost.ForceMerge(1)
 
-        writer.Close()
-        writer_localhost.Close()
+        writer.Dispose()
+        writer_localhost.Dispose()
 
         MsgBox("Base de datos creada correctamente")
     End Sub

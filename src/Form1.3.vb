@@ -2,7 +2,7 @@ Imports Lucene.Net
 Imports Lucene.Net.Store
 Imports Lucene.Net.Index
 Imports Lucene.Net.Analysis
-Imports Lucene.Net.QueryParsers
+Imports Lucene.Net.QueryParsers.Classic
 Imports Lucene.Net.Search
 Imports Lucene.Net.Documents
 Imports System.Runtime.InteropServices.Marshal
@@ -60,7 +60,7 @@ Partial Public Class Form1
         If analizar_palabra(palabra) = False And opciones.orden_exacto = True Then
             mensaje_de_error(5)
         End If
-        analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS)
+        analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer(Lucene.Net.Util.LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS)
         'Analizamos el Filtro Raiz Semántica
         If opciones.raiz_semantica = False Then
             'Declaramos el fichero de donde debe leer
@@ -79,12 +79,12 @@ Partial Public Class Form1
             'Usamos el CIAIAnalyser para analizar y tokenizar
             analizador = New MassiveAnalyzer.CIAIAnalyser()
             'Leemos todos los documentos
-            readerepST = IndexReader.Open(fsd, True)
-            ' The True argument opens the readers read-only; IndexReader.Open throws when the
+            readerepST = IndexReader.Open(fsd)
+            ' The readers are read-only; IndexReader.Open throws when the
             ' directory holds no index.
-            readerrvST = IndexReader.Open(rsd, True)
-            readerdbaST = IndexReader.Open(dbasd, True)
-            readercbaST = IndexReader.Open(cbasd, True)
+            readerrvST = IndexReader.Open(rsd)
+            readerdbaST = IndexReader.Open(dbasd)
+            readercbaST = IndexReader.Open(cbasd)
 
             'Abrimos los indexadores
             searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
@@ -102,12 +102,12 @@ Partial Public Class Form1
             dbasd = FSDirectory.Open(dir_dba)
             cbasd = FSDirectory.Open(dir_cba)
             'Usamos el SnowballAnalyser con el idioma español para analizar y tokenizar
-            analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS)
+            analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer(Lucene.Net.Util.LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS)
             'Leemos los documentos de los indexadores
-            readerepST = IndexReader.Open(fsd, True)
-            readerrvST = IndexReader.Open(rsd, True)
-            readerdbaST = IndexReader.Open(dbasd, True)
-            readercbaST = IndexReader.Open(cbasd, True)
+            readerepST = IndexReader.Open(fsd)
+            readerrvST = IndexReader.Open(rsd)
+            readerdbaST = IndexReader.Open(dbasd)
+            readercbaST = IndexReader.Open(cbasd)
             'Abrimos los indexadores
             searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
             searcherrv = New Lucene.Net.Search.IndexSearcher(readerrvST)
@@ -124,12 +124,12 @@ Partial Public Class Form1
             dbasd = FSDirectory.Open(dir_dba)
             cbasd = FSDirectory.Open(dir_cba)
             'Usamos el SnowballAnalyser con el idioma español para analizar y tokenizar
-            analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer("Spanish", Palabras_constantes.STOP_WORDS)
+            analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer(Lucene.Net.Util.LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS)
             'Leemos los documentos de los indexadores
-            readerepST = IndexReader.Open(fsd, True)
-            readerrvST = IndexReader.Open(rsd, True)
-            readerdbaST = IndexReader.Open(dbasd, True)
-            readercbaST = IndexReader.Open(cbasd, True)
+            readerepST = IndexReader.Open(fsd)
+            readerrvST = IndexReader.Open(rsd)
+            readerdbaST = IndexReader.Open(dbasd)
+            readercbaST = IndexReader.Open(cbasd)
             'Abrimos los indexadores
             searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
             searcherrv = New Lucene.Net.Search.IndexSearcher(readerrvST)
@@ -138,7 +138,7 @@ Partial Public Class Form1
         End If
 
         'Establecemos el parser
-        parserquery_ep = New QueryParser(Lucene.Net.Util.Version.LUCENE_29, "texto", analizador)
+        parserquery_ep = New QueryParser(Lucene.Net.Util.LuceneVersion.LUCENE_48, "texto", analizador)
         ' Parse throws ParseException on query syntax it cannot read, and nothing in this method
         ' catches it.
         query_ep = parserquery_ep.Parse(palabra_query_ep)

@@ -27,7 +27,7 @@ Imports System.Drawing
 Imports System.IO
 Imports System.Web
 Imports System.Text.RegularExpressions
-Imports Lucene.Net.QueryParsers
+Imports Lucene.Net.QueryParsers.Classic
 Imports Lucene.Net.Search
 Imports Lucene.Net.Util
 Imports Lucene.Net.Search.Highlight
@@ -84,9 +84,9 @@ Partial Public Class Form1
             End If
 
             Dim directory As Lucene.Net.Store.Directory = FSDirectory.Open(dir)
-            Dim analyzer As New Snowball.SnowballAnalyzer("Spanish", STOP_WORDS)
+            Dim analyzer As New Snowball.SnowballAnalyzer(LuceneVersion.LUCENE_48, "Spanish", STOP_WORDS)
             ' The index is opened read-only; this handler only reads one stored document from it.
-            Dim reader As IndexReader = IndexReader.Open(directory, True)
+            Dim reader As IndexReader = IndexReader.Open(directory)
 
             Dim doc2 As New Document()
             ' The document number is only meaningful for the same index it was taken from. CInt
@@ -113,7 +113,7 @@ Partial Public Class Form1
                 crearTabNuevo(doc2.Get("capitulo_num") & ": " & analizar_longitud(doc2.Get("libro")) & " (" & analizar_longitud(resultado(1)) & ")", busq, True)
                 ' Parse throws a ParseException if the text from palabra_to_query is not valid
                 ' query syntax.
-                Dim parser2 As New QueryParser(Lucene.Net.Util.Version.LUCENE_29, "texto", analyzer)
+                Dim parser2 As New QueryParser(LuceneVersion.LUCENE_48, "texto", analyzer)
                 Dim Query As Query = parser2.Parse(word)
 
                 Dim exacto As String
@@ -156,7 +156,7 @@ Partial Public Class Form1
             ElseIf return_value = True And resultado(0) = "rv" Then
                 busq.resultados = False
                 crearTabNuevo(get_libro_rv(CInt(doc2.Get("libro"))) & " " & doc2.Get("capitulo"), busq, True)
-                Dim parser2 As New QueryParser(Lucene.Net.Util.Version.LUCENE_29, "texto", analyzer)
+                Dim parser2 As New QueryParser(LuceneVersion.LUCENE_48, "texto", analyzer)
                 Dim Query As Query = parser2.Parse(word)
 
                 Dim exacto As String
@@ -191,7 +191,7 @@ Partial Public Class Form1
             ElseIf return_value = True And resultado(0) = "dba" Then
                 busq.resultados = False
                 crearTabNuevo(doc2.Get("capitulo_num") & ": " & analizar_longitud(doc2.Get("libro")) & " (" & analizar_longitud(resultado(1)) & ")", busq, True)
-                Dim parser2 As New QueryParser(Lucene.Net.Util.Version.LUCENE_29, "texto", analyzer)
+                Dim parser2 As New QueryParser(LuceneVersion.LUCENE_48, "texto", analyzer)
                 Dim Query As Query = parser2.Parse(word)
 
                 Dim exacto As String
@@ -234,7 +234,7 @@ Partial Public Class Form1
             ElseIf return_value = True And resultado(0) = "cba" Then
                 busq.resultados = False
                 crearTabNuevo(doc2.Get("capitulo_num") & ": " & analizar_longitud(doc2.Get("libro")) & " (" & analizar_longitud(resultado(1)) & ")", busq, True)
-                Dim parser2 As New QueryParser(Lucene.Net.Util.Version.LUCENE_29, "texto", analyzer)
+                Dim parser2 As New QueryParser(LuceneVersion.LUCENE_48, "texto", analyzer)
                 Dim Query As Query = parser2.Parse(word)
 
                 Dim exacto As String

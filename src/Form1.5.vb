@@ -177,7 +177,7 @@ Partial Public Class Form1
             Dim dir As New DirectoryInfo(lucenePath)
             Dim directory = Lucene.Net.Store.FSDirectory.Open(dir)
             ' The index is opened read-only.
-            Dim reader As IndexReader = IndexReader.Open(directory, True)
+            Dim reader As IndexReader = IndexReader.Open(directory)
 
             Dim Doc As New Document
             ' Name must convert to an Integer document number within the index, otherwise CInt or

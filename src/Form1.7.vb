@@ -1,7 +1,7 @@
 Imports Lucene.Net.Search
 Imports Lucene.Net.Documents
 Imports Lucene.Net.QueryParsers
-Imports Lucene.Net.Highlight
+Imports Lucene.Net.Search.Highlight
 Imports Lucene.Net.Analysis
 Imports Lucene.Net.Analysis.Tokenattributes
 Imports Lucene.Net.Analysis.Standard
@@ -153,11 +153,11 @@ Partial Public Class Form1
         ' The field name "texto" must match the indexed field and the field given to the analyzer
         ' below.
         Dim resaltador As New Highlighter(formato, New QueryScorer(consulta, lector, "texto"))
-        resaltador.SetTextFragmenter(fragmento)
+        resaltador.TextFragmenter = fragmento
 
-        ' analizador is late-bound, so any object with a TokenStream(String, TextReader) method
+        ' analizador is late-bound, so any object with a GetTokenStream(String, TextReader) method
         ' works, and a missing method fails only at run time.
-        Dim tokens_completos As TokenStream = analizador.TokenStream("texto", New System.IO.StringReader(texto))
+        Dim tokens_completos As TokenStream = analizador.GetTokenStream("texto", New System.IO.StringReader(texto))
 
         ' Returns only the best fragment. Single quotes in the result are doubled.
         resultado = resaltador.GetBestFragments(tokens_completos, texto, 1, "...").Replace("'", "''")

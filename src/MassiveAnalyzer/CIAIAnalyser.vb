@@ -2,6 +2,7 @@ Imports Lucene.Net.Analysis.Standard
 Imports Lucene.Net.Util
 Imports System.IO
 Imports Lucene.Net.Analysis
+Imports Lucene.Net.Analysis.Core
 Namespace MassiveAnalyzer
   Public Class CIAIAnalyser
     Inherits Analyzer
@@ -10,19 +11,20 @@ Namespace MassiveAnalyzer
     ''' The tokenizer comes first, then filters wrap it in order. Stop words are checked before
     ''' lowercasing and accent folding, so they meet tokens in their original form.
     ''' </summary>
-    Public Overrides Function TokenStream(ByVal fieldName As String, ByVal reader As System.IO.TextReader) As TokenStream
+    Protected Overrides Function CreateComponents(ByVal fieldName As String, ByVal reader As System.IO.TextReader) As TokenStreamComponents
 
-      Dim result As TokenStream = New StandardTokenizer(Version.LUCENE_29, reader)
+      Dim result As TokenStream = New StandardTokenizer(LuceneVersion.LUCENE_48, reader)
       Dim archivo As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\stop.txt"
       Dim StopWordsFile As New System.IO.FileInfo(archivo)
       ' This cast only works while result is still the tokenizer, so it must run before any filter
       ' wraps it.
-      CType(result, StandardTokenizer).SetMaxTokenLength(255)
-      result = New StandardFilter(result)
-      result = New StopFilter(result, Palabras_constantes.STOP_WORDS_RV)
+      CType(result, StandardTokenizer).MaxTokenLength = 255
+      Dim tokenizer As Tokenizer = CType(result, Tokenizer)
+      result = New StandardFilter(LuceneVersion.LUCENE_48, result)
+      result = New StopFilter(LuceneVersion.LUCENE_48, result, Palabras_constantes.STOP_WORDS_RV)
 
-      result = New LowerCaseFilter(result)
-      Return New Lucene.Net.Analysis.ASCIIFoldingFilter(result)
+      result = New LowerCaseFilter(LuceneVersion.LUCENE_48, result)
+      Return New TokenStreamComponents(tokenizer, New Lucene.Net.Analysis.Miscellaneous.ASCIIFoldingFilter(result))
     End Function
   End Class
 End Namespace
