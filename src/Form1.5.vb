@@ -196,9 +196,9 @@ Partial Public Class Form1
             ElseIf bbdd = "rv" Then
                 hacer_busqueda = pestaña_repetida(get_libro_rv(Doc.Get("libro")) & " " & Doc.Get("capitulo"), opciones_busqueda)
             ElseIf bbdd = "cba" Then
-                hacer_busqueda = pestaña_repetida(Doc.Get("libro") & ": " & Doc.Get("capitulo"), opciones_busqueda)
+                hacer_busqueda = pestaña_repetida(Doc.Get("capitulo_num") & ": " & analizar_longitud(Doc.Get("libro")), opciones_busqueda)
             ElseIf bbdd = "dba" Then
-                hacer_busqueda = pestaña_repetida(Doc.Get("libro") & ": " & Doc.Get("capitulo"), opciones_busqueda)
+                hacer_busqueda = pestaña_repetida(Doc.Get("capitulo_num") & ": " & analizar_longitud(Doc.Get("libro")), opciones_busqueda)
             End If
 
             If (hacer_busqueda And bbdd = "ep") Then
