@@ -410,7 +410,7 @@ Partial Public Class Form1
                     crearTabNuevo("Resultados: " & busqueda_rapida1.Text & "    ", opcion_defecto, False)
                     ' Must run after crearTabNuevo: it takes the last tab page and its first
                     ' control, which is the WebBrowser added there.
-                    mostrar_resultados(busqueda_rapida1.Text, TabControl1.Controls.Item(TabControl1.TabPages.Count - 1).Controls.Item(0), TabControl1.Controls.Item(TabControl1.TabPages.Count - 1).TabIndex, opcion_defecto)
+                    mostrar_resultados(busqueda_rapida1.Text, TabControl1.Controls.Item(TabControl1.TabPages.Count - 1).Controls.Item(0), TabControl1.TabPages.Count - 1, opcion_defecto)
                 End If
             Else
                 mensaje_de_error(error_catch)

@@ -150,7 +150,7 @@ Partial Public Class Form1
                 html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
-                TabControl1.SelectedIndex = TabControl1.Controls((TabControl1.TabPages.Count) - 1).TabIndex
+                TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                 cambio_focus()
 
             ElseIf return_value = True And resultado(0) = "rv" Then
@@ -185,7 +185,7 @@ Partial Public Class Form1
                 html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & get_libro_rv(CInt(doc2.Get("libro"))) & " " & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
-                TabControl1.SelectedIndex = TabControl1.Controls((TabControl1.TabPages.Count) - 1).TabIndex
+                TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                 cambio_focus()
 
             ElseIf return_value = True And resultado(0) = "dba" Then
@@ -228,7 +228,7 @@ Partial Public Class Form1
                 End If
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
-                TabControl1.SelectedIndex = TabControl1.Controls((TabControl1.TabPages.Count) - 1).TabIndex
+                TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                 cambio_focus()
 
             ElseIf return_value = True And resultado(0) = "cba" Then
@@ -268,7 +268,7 @@ Partial Public Class Form1
                 End If
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
-                TabControl1.SelectedIndex = TabControl1.Controls((TabControl1.TabPages.Count) - 1).TabIndex
+                TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                 cambio_focus()
             End If
 

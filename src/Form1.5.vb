@@ -236,7 +236,7 @@ Partial Public Class Form1
                 ' page written into the already opened document.
                 If tab_elegida = 0 Then
                     obj.DocumentText = text
-                    TabControl1.SelectedIndex = (TabControl1.Controls.Item(TabControl1.TabPages.Count - 1)).TabIndex
+                    TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                     cambio_focus()
                 Else
                     obj.Document.Write(text)
@@ -272,7 +272,7 @@ Partial Public Class Form1
 
                 If tab_elegida = 0 Then
                     obj.DocumentText = text
-                    TabControl1.SelectedIndex = (TabControl1.Controls.Item(TabControl1.TabPages.Count - 1)).TabIndex
+                    TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                     cambio_focus()
                 Else
                     obj.Document.Write(text)
@@ -320,7 +320,7 @@ Partial Public Class Form1
 
                 If tab_elegida = 0 Then
                     obj.DocumentText = text
-                    TabControl1.SelectedIndex = (TabControl1.Controls.Item(TabControl1.TabPages.Count - 1)).TabIndex
+                    TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                     cambio_focus()
                 Else
                     obj.Document.Write(text)
@@ -361,7 +361,7 @@ Partial Public Class Form1
 
                 If tab_elegida = 0 Then
                     obj.DocumentText = text
-                    TabControl1.SelectedIndex = (TabControl1.Controls.Item(TabControl1.TabPages.Count - 1)).TabIndex
+                    TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                     cambio_focus()
                 Else
                     obj.Document.Write(text)

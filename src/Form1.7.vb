@@ -120,7 +120,7 @@ Partial Public Class Form1
                 Call crearTabNuevo("Resultados: " & av_TextBox.Text & "    ", opciones, 0)
                 ' This relies on crearTabNuevo adding the new tab last, with its display control
                 ' first.
-                Call mostrar_resultados(av_TextBox.Text, TabControl1.Controls(TabControl1.TabPages.Count - 1).Controls(0), TabControl1.Controls(TabControl1.TabPages.Count - 1).TabIndex, opciones)
+                Call mostrar_resultados(av_TextBox.Text, TabControl1.Controls(TabControl1.TabPages.Count - 1).Controls(0), TabControl1.TabPages.Count - 1, opciones)
             End If
         End If
     End Sub
@@ -494,7 +494,7 @@ Partial Public Class Form1
         Dim resultado As Boolean = False
         For Each pestaña As Control In TabControl1.Controls
             If pestaña.Text = titulo And pestaña.Tag = opciones_busqueda_to_tag(opciones) Then
-                TabControl1.SelectedIndex = pestaña.TabIndex
+                TabControl1.SelectedTab = pestaña
                 Call cambio_focus()
                 Return False
             End If

@@ -69,6 +69,20 @@ Public Class LecturaTests
         ' The start tab has no close icon.
         ClickEnPestaña(f, 15, 9)
         Assert.Equal(1, f.TabControl1.TabCount)
+        ' After a close, a new tab and an open one are still selected by their place.
+        AbrirCapitulo(f, "Biblia Reina Valera 1960", "Génesis", "Capítulo 1")
+        AbrirCapitulo(f, "Biblia Reina Valera 1960", "Génesis", "Capítulo 2")
+        f.TabControl1.SelectedIndex = 1
+        ClickEnPestaña(f, 15, 9)
+        ClickEnPestaña(f, 15, 9)
+        AbrirCapitulo(f, "Biblia Reina Valera 1960", "Génesis", "Capítulo 3")
+        Assert.Equal("Génesis 3", f.TabControl1.SelectedTab.Text)
+        AbrirCapitulo(f, "Biblia Reina Valera 1960", "Génesis", "Capítulo 2")
+        Assert.Equal("Génesis 2", f.TabControl1.SelectedTab.Text)
+        Assert.Equal(3, f.TabControl1.TabCount)
+        ' Home goes back to the start tab.
+        f.ToolStripButton1.PerformClick()
+        Assert.Equal("Inicio", f.TabControl1.SelectedTab.Text)
         f.Close()
     End Sub
 
