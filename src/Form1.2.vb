@@ -67,7 +67,7 @@ Partial Public Class Form1
         ToolStripStatusLabel1.Text = "Haga Click para acceder al capítulo siguiente del libro actual"
     End Sub
 
-    Private Sub ToolStripButton4_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseMove
+    Private Sub ToolStripButton4_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -83,7 +83,7 @@ Partial Public Class Form1
         ToolStripStatusLabel1.Text = "Haga Click para acceder al capítulo anterior del libro actual"
     End Sub
 
-    Private Sub ToolStripButton3_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseMove
+    Private Sub ToolStripButton3_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
