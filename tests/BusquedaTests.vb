@@ -38,9 +38,9 @@ Public Class BusquedaTests
         Assert.Contains("Juan", pagina)
         Assert.Contains("<strong><font style=""background-color:#66FFFF"">amor</font></strong>", pagina)
         Assert.Contains("id=""ep|amor|", pagina)
-        ' The same search again selects its tab.
+        ' The same search again, by Enter in the box, selects its tab.
         f.TabControl1.SelectedIndex = 0
-        Busqueda_rapida(f, "amor")
+        Llamar(f, "busqueda_rapida1_enter", f.busqueda_rapida1, New KeyEventArgs(Keys.Enter))
         Assert.Equal(2, f.TabControl1.TabCount)
         Assert.Equal("Resultados: amor    ", f.TabControl1.SelectedTab.Text)
         f.Close()
@@ -65,6 +65,11 @@ Public Class BusquedaTests
         Assert.Equal(2, Total(Busqueda_avanzada(f, "amor de Dios", "ep", True, True), "ESPÍRITU DE PROFECÍA"))
         Assert.Equal(0, Total(Busqueda_avanzada(f, "Dios de amor", "ep", True, True), "ESPÍRITU DE PROFECÍA"))
         Assert.Equal(3, Total(Busqueda_avanzada(f, "Dios de amor", "ep", False, True), "ESPÍRITU DE PROFECÍA"))
+        ' Enter in the words box starts the search too.
+        f.av_TextBox.Text = "amor"
+        Llamar(f, "av_TextBox_Keydown", f.av_TextBox, New KeyEventArgs(Keys.Enter))
+        Assert.Equal(3, Total(Pagina(f), "ESPÍRITU DE PROFECÍA"))
+        Assert.Equal("Resultados: amor    ", f.TabControl1.SelectedTab.Text)
         f.Close()
     End Sub
 

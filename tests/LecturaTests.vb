@@ -100,4 +100,16 @@ Public Class LecturaTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Buscar_en_la_pestaña_actual_lleva_el_foco_a_la_pagina()
+        Dim f = Abrir()
+        Assert.False(f.ToolStripButton8.Enabled)
+        AbrirCapitulo(f, "Libros del Espíritu de Profecía", "LA EDUCACIÓN", "La fuente y el propósito")
+        Assert.True(f.ToolStripButton8.Enabled)
+        Assert.Same(f.TreeView1, f.SplitContainer1.ActiveControl)
+        f.ToolStripButton8.PerformClick()
+        Assert.Same(f.TabControl1.SelectedTab.Controls(0), f.SplitContainer1.ActiveControl)
+        f.Close()
+    End Sub
+
 End Class
