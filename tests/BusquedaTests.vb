@@ -3,8 +3,7 @@ Imports System.Text.RegularExpressions
 Public Class BusquedaTests
 
     Private Shared Function Busqueda_rapida(ByVal f As Form1, ByVal palabras As String) As String
-        f.busqueda_rapida1.Text = palabras
-        f.BTNbusqueda_rapida.PerformClick()
+        Busqueda_rapida_sin_pagina(f, palabras)
         Return Pagina(f)
     End Function
 

@@ -22,16 +22,6 @@ Public Module Ventana
         Return f
     End Function
 
-    ''' <summary>Pumps the message loop until the condition holds, or fails after ten seconds.</summary>
-    Public Sub Esperar(ByVal condicion As Func(Of Boolean))
-        Dim limite = DateTime.Now.AddSeconds(10)
-        While Not condicion()
-            If DateTime.Now > limite Then Throw New TimeoutException()
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     ''' <summary>
     ''' Runs abrir, which shows a modal window; once it shows, leer reads it and it is closed.
     ''' Returns what leer read, or Nothing when no window showed.
@@ -56,10 +46,10 @@ Public Module Ventana
         Return leido
     End Function
 
-    ''' <summary>The browser of the selected tab, once the page given to it has loaded.</summary>
+    ''' <summary>The page of the selected tab, which has loaded once it was given.</summary>
     Public Function Pagina(ByVal f As Form1) As String
         Dim navegador = CType(f.TabControl1.SelectedTab.Controls(0), WebBrowser)
-        Esperar(Function() navegador.Document IsNot Nothing)
+        Assert.NotNull(navegador.Document)
         Return navegador.DocumentText
     End Function
 
