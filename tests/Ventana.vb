@@ -1,4 +1,4 @@
-' Helpers for the tests: Form1 as the program shows it, pumped until its pages have loaded.
+' Helpers for the tests: Form1 as the program shows it, opened and searched as a reader does.
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
