@@ -87,6 +87,8 @@ Public Class BusquedaTests
     <Fact>
     Public Sub Los_libros_marcados_en_opciones_quedan_fuera()
         Dim f = Abrir()
+        ' A results tab is open while the dialog shows, as a reader has one.
+        Busqueda_rapida(f, "amor")
         ConVentanaModal(Sub() f.Opciones.PerformClick(),
                         Function(v)
                             Dim d = CType(v, Dialog2)

@@ -42,7 +42,8 @@ Namespace Mono.WebKit
             browser.ShowPage(parsed.DocumentNode)
         End Sub
 
-        ' A new page (WinForms' DocumentText setter): its content, then the load events.
+        ' A new page (WinForms' DocumentText setter) or the same one again (Reload): its content,
+        ' then the load events.
         Friend Sub Open(value As String)
             SetHtml(value)
             browser.RaiseLoadEvents()

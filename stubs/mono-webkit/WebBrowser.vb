@@ -163,9 +163,9 @@ Namespace Mono.WebKit
             view.Text = text.ToString().Trim()
         End Sub
 
-        ' Called when the whole page has been replaced (WinForms' DocumentText). The events are
-        ' raised at once, so WinForms' Document is ready when the DocumentText setter returns, as
-        ' the program expects of a page given to a new browser.
+        ' Called when the whole page has been replaced (WinForms' DocumentText) or loaded again
+        ' (Reload). The events are raised at once, so WinForms' Document is ready when the
+        ' DocumentText setter returns, as the program expects of a page given to a new browser.
         Friend Sub RaiseLoadEvents()
             RaiseEvent LoadStarted(Me, New LoadStartedEventArgs(BlankUri, String.Empty))
             RaiseEvent LoadCommited(Me, New LoadCommitedEventArgs(BlankUri))
@@ -204,7 +204,8 @@ Namespace Mono.WebKit
     End Class
 
     ' The page has no history; about:blank (what WinForms' HtmlDocument.OpenNew asks for) is the
-    ' only place it can go, and going there empties the same document without any event.
+    ' only place it can go, and going there empties the same document without any event. Reload
+    ' loads the page it holds again.
     Friend Class PageNavigation
         Implements INavigation
 
@@ -217,6 +218,16 @@ Namespace Mono.WebKit
         Public Sub Go(url As String, flags As LoadFlags) Implements INavigation.Go
             If url <> "about:blank" Then Throw New NotSupportedException("Only about:blank can be opened.")
             doc.SetHtml(String.Empty)
+        End Sub
+
+        ' The same page again, with its load events. WinForms' WebBrowser.Refresh asks for it, and
+        ' Mono refreshes every control of a form that a modal window disables and enables again.
+        Public Sub Reload() Implements INavigation.Reload
+            doc.Open(doc.Source)
+        End Sub
+
+        Public Sub Reload([option] As ReloadOption) Implements INavigation.Reload
+            Reload()
         End Sub
 
 #Region "Not supported by this stand-in"
@@ -243,12 +254,6 @@ Namespace Mono.WebKit
 
         Public Sub Home() Implements INavigation.Home
             Throw New NotSupportedException()
-        End Sub
-
-        Public Sub Reload() Implements INavigation.Reload
-        End Sub
-
-        Public Sub Reload([option] As ReloadOption) Implements INavigation.Reload
         End Sub
 
         Public Sub [Stop]() Implements INavigation.Stop
