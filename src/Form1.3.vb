@@ -16,7 +16,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Searches the checked sources, builds one HTML page with a summary table and one section per
     ''' source, shows it in the given browser and selects the tab. Readers and searchers are opened
-    ''' anew on each call.
+    ''' anew on each call, and the readers and directories are closed once the page is built.
     ''' </summary>
     Private Sub mostrar_resultados(ByVal palabra As String, ByVal navegador As WebBrowser, ByVal pestaña As Integer, ByVal opciones As opciones_de_busqueda)
 
@@ -338,6 +338,14 @@ Partial Public Class Form1
         End If
         ' Closes the font tag opened at the start of the summary table.
         html_resultados_ep = html_resultados_ep & "</font>"
+        readerepST.Dispose()
+        readerrvST.Dispose()
+        readerdbaST.Dispose()
+        readercbaST.Dispose()
+        fsd.Dispose()
+        rsd.Dispose()
+        dbasd.Dispose()
+        cbasd.Dispose()
 
         'Mostramos los resultados
         navegador.DocumentText = html_resultados_ep

@@ -271,7 +271,8 @@ Partial Public Class Form1
                 TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
                 cambio_focus()
             End If
-
+            reader.Dispose()
+            directory.Dispose()
 
         End If
 

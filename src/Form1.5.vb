@@ -183,6 +183,8 @@ Partial Public Class Form1
             ' Name must convert to an Integer document number within the index, otherwise CInt or
             ' the reader throws.
             Doc = reader.Document(CInt(nombre))
+            reader.Dispose()
+            directory.Dispose()
 
             Dim hacer_busqueda As Boolean = False
 

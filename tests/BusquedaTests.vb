@@ -28,7 +28,10 @@ Public Class BusquedaTests
     <Fact>
     Public Sub Busqueda_rapida_muestra_resultados_del_EP_y_la_Biblia()
         Dim f = Abrir()
+        Dim abiertos = Indices_abiertos()
         Dim pagina = Busqueda_rapida(f, "amor")
+        ' The search closes the indexes it opened.
+        Assert.Equal(abiertos, Indices_abiertos())
         Assert.Equal("Resultados: amor    ", f.TabControl1.SelectedTab.Text)
         Assert.Equal(3, Total(pagina, "ESPÍRITU DE PROFECÍA"))
         Assert.Equal(2, Total(pagina, "BIBLIA REINA VALERA 1960"))

@@ -3,6 +3,7 @@ Public Class LecturaTests
     <Fact>
     Public Sub Abre_un_capitulo_de_cada_coleccion()
         Dim f = Abrir()
+        Dim abiertos = Indices_abiertos()
         Dim pagina = AbrirCapitulo(f, "Libros del Espíritu de Profecía", "EL CAMINO A CRISTO", "La oración")
         Assert.Equal("2: EL CAMINO A CRISTO", f.TabControl1.SelectedTab.Text)
         Assert.Contains("diálogo del alma con Dios", pagina)
@@ -21,6 +22,8 @@ Public Class LecturaTests
         Assert.Equal("2: Comentario Bíblico A...", f.TabControl1.SelectedTab.Text)
         Assert.Contains("El huerto del Edén", pagina)
         Assert.Equal(5, f.TabControl1.TabCount)
+        ' Each chapter closes the index it was read from.
+        Assert.Equal(abiertos, Indices_abiertos())
         f.Close()
     End Sub
 

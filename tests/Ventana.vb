@@ -53,6 +53,11 @@ Public Module Ventana
         Return navegador.DocumentText
     End Function
 
+    ''' <summary>How many index files under dat the process holds mapped, as /proc/self/maps lists them.</summary>
+    Public Function Indices_abiertos() As Integer
+        Return IO.File.ReadAllLines("/proc/self/maps").Count(Function(l) l.Contains("Xdata"))
+    End Function
+
     ''' <summary>Selects a node by its path of texts and double-clicks it, as a reader does.</summary>
     Public Function AbrirCapitulo(ByVal f As Form1, ByVal ParamArray ruta() As String) As String
         Dim nodos = f.TreeView1.Nodes
