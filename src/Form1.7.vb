@@ -232,9 +232,10 @@ Partial Public Class Form1
             End If
 
             For Each x As String In palabras
-                ' A word counts only when a space follows it inside the window, and the match is
-                ' case-insensitive under the current culture.
-                If pre_parrafo.IndexOf(x & " ", StringComparison.CurrentCultureIgnoreCase) <> -1 Then
+                ' A word counts only when no letter or digit follows it inside the window (a space,
+                ' punctuation or the end of the window), and the match is case-insensitive under the
+                ' current culture.
+                If Regex.IsMatch(pre_parrafo, Regex.Escape(x) & "(\W|$)", RegexOptions.IgnoreCase) Then
                     cont_palabras = cont_palabras + 1
                 End If
             Next

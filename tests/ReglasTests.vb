@@ -34,6 +34,9 @@ Public Class ReglasTests
         Assert.Equal("FALSE", Llamar(f, "fragmento_highlight_exacto", texto, "Dios de amor", False))
         ' Accents are ignored in the match and kept in the result.
         Assert.Contains(">Oración de fe<", CStr(Llamar(f, "fragmento_highlight_exacto", "La Oración de fe sana.", "oracion de fe", True)))
+        ' The last word counts before punctuation and at the end of the text.
+        Assert.Contains(">amó Dios al mundo<", CStr(Llamar(f, "fragmento_highlight_exacto", "De tal manera amó Dios al mundo, que dio a su Hijo.", "amo Dios al mundo", True)))
+        Assert.Contains(">el amor de Dios<", CStr(Llamar(f, "fragmento_highlight_exacto", "Porque ha hallado el amor de Dios", "el amor de Dios", True)))
     End Sub
 
     <Fact>
