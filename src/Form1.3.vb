@@ -184,6 +184,7 @@ Partial Public Class Form1
         ' each hit.
         displayresult = New System.IO.StreamReader(displayresults_ep)
         pagestring = displayresult.ReadToEnd
+        displayresult.Close()
         html_todoslosdoc = pagestring
 
         Dim tiporesultado As String = ""

@@ -140,6 +140,7 @@ Partial Public Class Form1
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
+                reader2.Close()
 
                 ' "#BDID#" receives "true|base|book|document number", so the page carries the same
                 ' base key and document number as the clicked id.
@@ -177,6 +178,7 @@ Partial Public Class Form1
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
+                reader2.Close()
 
                 html = html.Replace("#BDID#", "true|rv|" & doc2.Get("libro") & "|" & resultado(2))
                 html = html.Replace("#BBDD#", "Biblia Reina Valera 1960")
@@ -216,6 +218,7 @@ Partial Public Class Form1
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
+                reader2.Close()
 
                 html = html.Replace("#BDID#", "true|dba|" & doc2.Get("libro") & "|" & resultado(2))
                 html = html.Replace("#BBDD#", "Diccionario Bíblico Adventista")
@@ -255,6 +258,7 @@ Partial Public Class Form1
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
+                reader2.Close()
 
                 html = html.Replace("#BDID#", "true|cba|" & doc2.Get("libro") & "|" & resultado(2))
                 html = html.Replace("#BBDD#", "Comentario Bíblico Adventista")

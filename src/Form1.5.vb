@@ -226,6 +226,7 @@ Partial Public Class Form1
                 ' document.
                 Dim sr As New StreamReader(path_header1)
                 Dim text As String = sr.ReadToEnd
+                sr.Close()
                 text = text.Replace("#BDID#", "true" & "|ep|" & Doc.Get("libro") & "|" & nombre)
                 text = text.Replace("#BBDD#", "Espíritu de Profecía")
                 text = text.Replace("#LIBRO#", Doc.Get("libro"))
@@ -263,6 +264,7 @@ Partial Public Class Form1
 
                 Dim sr As New StreamReader(path_header1)
                 Dim text As String = sr.ReadToEnd
+                sr.Close()
                 text = text.Replace("#BDID#", "true" & "|rv|" & Doc.Get("libro") & "|" & nombre)
                 text = text.Replace("#BBDD#", "Biblia Reina Valera 1960")
                 text = text.Replace("#LIBRO#", get_libro_rv(Doc.Get("libro")))
@@ -303,6 +305,7 @@ Partial Public Class Form1
 
                 Dim sr As New StreamReader(path_header1)
                 Dim text As String = sr.ReadToEnd
+                sr.Close()
                 text = text.Replace("#BDID#", "true" & "|dba|" & Doc.Get("libro") & "|" & nombre)
                 text = text.Replace("#BBDD#", "Diccionario Bíblico Adventista")
                 text = text.Replace("#LIBRO#", Doc.Get("libro"))
@@ -346,6 +349,7 @@ Partial Public Class Form1
 
                 Dim sr As New StreamReader(path_header1)
                 Dim text As String = sr.ReadToEnd
+                sr.Close()
                 text = text.Replace("#BDID#", "true" & "|cba|" & Doc.Get("libro") & "|" & nombre)
                 text = text.Replace("#BBDD#", "Comentario Bíblico Adventista")
                 text = text.Replace("#LIBRO#", Doc.Get("libro"))
