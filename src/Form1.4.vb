@@ -148,7 +148,7 @@ Partial Public Class Form1
                 html = html.Replace("#BBDD#", "Espíritu de Profecía")
                 html = html.Replace("#LIBRO#", doc2.Get("libro"))
                 html = html.Replace("#CAPITULO#", doc2.Get("capitulo"))
-                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
+                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "</font></strong>")
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
                 TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
@@ -184,7 +184,7 @@ Partial Public Class Form1
                 html = html.Replace("#BBDD#", "Biblia Reina Valera 1960")
                 html = html.Replace("#LIBRO#", get_libro_rv(CInt(doc2.Get("libro"))))
                 html = html.Replace("#CAPITULO#", doc2.Get("capitulo"))
-                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
+                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "</font></strong>")
                 html = html & "<br><br><font size=""4"" face=""Calibri""><center><strong><font color=""#0E55A3"">" & get_libro_rv(CInt(doc2.Get("libro"))) & " " & doc2.Get("capitulo") & "</font></strong></center></font><br><br><font size=""3"" face=""Calibri"">" & exacto2 & "</font>"
                 navegador_nuevo.DocumentText = html
                 TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
@@ -224,7 +224,7 @@ Partial Public Class Form1
                 html = html.Replace("#BBDD#", "Diccionario Bíblico Adventista")
                 html = html.Replace("#LIBRO#", doc2.Get("libro"))
                 html = html.Replace("#CAPITULO#", doc2.Get("capitulo"))
-                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
+                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "</font></strong>")
                 ' The introduction entry gets no book-name banner above the chapter title.
                 If doc2.Get("libro") <> "Introducción e instrucciones de uso" Then
                     html = html & "<br /><br /><font size=""9"" face=""Calibri"" color=""#284E77"" style=""background-color:#D9E2F9"">" & doc2.Get("libro") & "</font>"
@@ -264,7 +264,7 @@ Partial Public Class Form1
                 html = html.Replace("#BBDD#", "Comentario Bíblico Adventista")
                 html = html.Replace("#LIBRO#", doc2.Get("libro"))
                 html = html.Replace("#CAPITULO#", doc2.Get("capitulo"))
-                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "<font></strong>")
+                html = html.Replace("#PALABRA#", "<strong><font style=""background-color:#66FFFF"">" + resultado(1) + "</font></strong>")
                 ' Get returns Nothing for a missing field. VB compares Nothing as equal to "", so
                 ' documents without "seccion" also skip the banner.
                 If doc2.Get("seccion") <> "" Then
