@@ -367,9 +367,10 @@ Partial Public Class Form1
         While cadena_sin_acentos.IndexOf(palabra_sin_acentos, pos_act, StringComparison.CurrentCultureIgnoreCase) > -1
             pos_act = cadena_sin_acentos.IndexOf(palabra_sin_acentos, pos_act, StringComparison.CurrentCultureIgnoreCase)
 
-            ' Replace wraps every occurrence of this exact spelling, not only the one at pos_act.
+            ' Replace wraps every occurrence of this exact spelling, not only the one at pos_act, so
+            ' it runs only at the first occurrence of each spelling.
             palabra_details_act = cadena_original.Substring(pos_act, palabra_busqueda.Length)
-            return_value = return_value.Replace(palabra_details_act, "<strong><font style=""background-color:#66FFFF"">" + palabra_details_act + "</font></strong>")
+            If cadena_original.IndexOf(palabra_details_act, StringComparison.Ordinal) = pos_act Then return_value = return_value.Replace(palabra_details_act, "<strong><font style=""background-color:#66FFFF"">" + palabra_details_act + "</font></strong>")
             pos_act = pos_act + palabra_busqueda.Length
             ' cont is checked before it is incremented, so at most 16 matches are processed.
             If cont >= 15 Then
