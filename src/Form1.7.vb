@@ -18,13 +18,12 @@ Partial Public Class Form1
         Dim fuente As New Font(RichTextBox2.Font, FontStyle.Bold)
         ' imagen must be a valid index in image_libros.
         PictureBox1.Image = image_libros.Images(imagen)
-        ' Values are placed into the RTF unescaped, so backslashes or braces in them are read as
-        ' RTF codes.
+        ' Backslashes and braces in the values are escaped, so the RTF reads them as text.
         RichTextBox2.Rtf = "{\rtf1\ansi\f0\pard" & _
-        "{\b Colección:} " & coleccion & vbNewLine & _
-        "\par {\b Libro:} " & libro & vbNewLine & _
-        "\par {\b Páginas:} " & paginas & vbNewLine & _
-        "\par {\b Descripción:} " & descripción & "}"
+        "{\b Colección:} " & coleccion.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
+        "\par {\b Libro:} " & libro.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
+        "\par {\b Páginas:} " & paginas.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
+        "\par {\b Descripción:} " & descripción.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & "}"
     End Sub
 
     Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
