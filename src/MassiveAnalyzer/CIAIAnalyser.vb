@@ -8,8 +8,8 @@ Namespace MassiveAnalyzer
     Inherits Analyzer
 
     ''' <summary>
-    ''' The tokenizer comes first, then filters wrap it in order. Stop words are checked before
-    ''' lowercasing and accent folding, so they meet tokens in their original form.
+    ''' The tokenizer comes first, then filters wrap it in order. Stop words are checked after
+    ''' lowercasing and before accent folding, so a capitalized stop word is removed too.
     ''' </summary>
     Protected Overrides Function CreateComponents(ByVal fieldName As String, ByVal reader As System.IO.TextReader) As TokenStreamComponents
 
@@ -21,9 +21,9 @@ Namespace MassiveAnalyzer
       CType(result, StandardTokenizer).MaxTokenLength = 255
       Dim tokenizer As Tokenizer = CType(result, Tokenizer)
       result = New StandardFilter(LuceneVersion.LUCENE_48, result)
+      result = New LowerCaseFilter(LuceneVersion.LUCENE_48, result)
       result = New StopFilter(LuceneVersion.LUCENE_48, result, Palabras_constantes.STOP_WORDS_RV)
 
-      result = New LowerCaseFilter(LuceneVersion.LUCENE_48, result)
       Return New TokenStreamComponents(tokenizer, New Lucene.Net.Analysis.Miscellaneous.ASCIIFoldingFilter(result))
     End Function
   End Class
