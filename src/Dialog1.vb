@@ -108,6 +108,8 @@ Public Class Dialog1
         ' Dispose returns.
         writer.ForceMerge(1)
         writer.Dispose()
+        rs.Close()
+        db.Close()
 
         MsgBox("Base de datos Lucene creada correctamente")
 
@@ -218,6 +220,8 @@ Public Class Dialog1
         writer.Dispose()
         writer_localhost.ForceMerge(1)
         writer_localhost.Dispose()
+        rs.Close()
+        db.Close()
         MsgBox("Base de datos Lucene creada correctamente")
     End Sub
 
@@ -768,6 +772,8 @@ Public Class Dialog1
 
         writer.Dispose()
         writer_localhost.Dispose()
+        rs.Close()
+        db.Close()
 
         MsgBox("Base de datos creada correctamente")
 
@@ -1103,6 +1109,7 @@ Public Class Dialog1
         Next
 
         strXmlData += vbCrLf & "    </Book>"
+        reader.Dispose()
 
         pStream.Write(strXmlData)
         pStream.Close()

@@ -14,6 +14,10 @@ Namespace Global.ADODB
             Datos = New DataSet()
             Datos.ReadXml(origen.Groups(1).Value.Trim())
         End Sub
+
+        Public Sub Close()
+            Datos = Nothing
+        End Sub
     End Class
 
     Public Class Field
