@@ -19,11 +19,12 @@ Partial Public Class Form1
         ' imagen must be a valid index in image_libros.
         PictureBox1.Image = image_libros.Images(imagen)
         ' Backslashes and braces in the values are escaped, so the RTF reads them as text.
+        Dim escapar = Function(valor As String) valor.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
         RichTextBox2.Rtf = "{\rtf1\ansi\f0\pard" & _
-        "{\b Colección:} " & coleccion.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
-        "\par {\b Libro:} " & libro.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
-        "\par {\b Páginas:} " & paginas.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & vbNewLine & _
-        "\par {\b Descripción:} " & descripción.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}") & "}"
+        "{\b Colección:} " & escapar(coleccion) & vbNewLine & _
+        "\par {\b Libro:} " & escapar(libro) & vbNewLine & _
+        "\par {\b Páginas:} " & escapar(paginas) & vbNewLine & _
+        "\par {\b Descripción:} " & escapar(descripción) & "}"
     End Sub
 
     Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
