@@ -1,5 +1,5 @@
 ' Stand-in for the mshtml interop assembly (Internet Explorer's DOM), which is not on this machine:
-' only IHTMLElement.id, for the one declaration in Form1.4.vb.
+' only IHTMLElement.id, for the one declaration in Form1.Resultados.vb.
 Namespace Global.mshtml
 
     Public Interface IHTMLElement
