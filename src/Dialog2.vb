@@ -11,10 +11,9 @@ Public Class Dialog2
   End Sub
 
   ''' <summary>
-  ''' Despite its name, this runs on MouseMove and gives the list focus whenever the pointer moves
-  ''' over it.
+  ''' Gives the list focus whenever the pointer moves over it.
   ''' </summary>
-  Private Sub CheckedListBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListBox1.MouseMove
+  Private Sub CheckedListBox1_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckedListBox1.MouseMove
     CheckedListBox1.Select()
   End Sub
 

@@ -362,7 +362,7 @@ Partial Public Class Form1
         busqueda_rapida1.SelectAll()
     End Sub
 
-    Private Sub busqueda_rapida1_enter(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles busqueda_rapida1.KeyUp
+    Private Sub busqueda_rapida1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles busqueda_rapida1.KeyUp
         If (e.KeyCode = Keys.Enter) Then
             e.SuppressKeyPress = True
             BTNbusqueda_rapida_Click(Me, EventArgs.Empty)
@@ -373,7 +373,7 @@ Partial Public Class Form1
     ''' Suppressing Enter on KeyDown keeps the text box from handling the key; the search itself
     ''' starts on KeyUp, so one press gives one search.
     ''' </summary>
-    Private Sub busqueda_rapida1_enter2(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles busqueda_rapida1.KeyDown
+    Private Sub busqueda_rapida1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles busqueda_rapida1.KeyDown
         If (e.KeyCode = Keys.Enter) Then
             e.SuppressKeyPress = True
         End If
@@ -427,11 +427,11 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub BTNbusqueda_rapida_Click2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTNbusqueda_rapida.MouseMove
+    Private Sub BTNbusqueda_rapida_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTNbusqueda_rapida.MouseMove
         ToolStripStatusLabel1.Text = "Haga click para iniciar una búsqueda rápida con las opciones más comunes"
     End Sub
 
-    Private Sub BTNbusqueda_rapida_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTNbusqueda_rapida.MouseLeave
+    Private Sub BTNbusqueda_rapida_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTNbusqueda_rapida.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 

@@ -27,17 +27,17 @@ Partial Public Class Form1
         "\par {\b Descripción:} " & escapar(descripción) & "}"
     End Sub
 
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         ' Tab 0 is the start tab.
         TabControl1.SelectedTab = TabControl1.TabPages(0)
         Call cambio_focus()
     End Sub
 
-    Private Sub ToolStripButton1_Click_2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseMove
+    Private Sub ToolStripButton1_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseMove
         ToolStripStatusLabel1.Text = "Haga click para ir a la pestaña de inicio"
     End Sub
 
-    Private Sub ToolStripButton1_Click_3(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseLeave
+    Private Sub ToolStripButton1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -508,77 +508,77 @@ Partial Public Class Form1
     Private Sub av_check_DBA_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_check_DBA.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para activar/desactivar la búsqueda en el Diccionario Bíblico Adventista"
     End Sub
-    Private Sub av_check_DBA_mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_DBA.MouseLeave
+    Private Sub av_check_DBA_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_DBA.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_check_CBA_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_check_CBA.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para activar/desactivar la búsqueda en el Comentario Bíblico Adventista"
     End Sub
-    Private Sub av_check_CBA_mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_CBA.MouseLeave
+    Private Sub av_check_CBA_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_CBA.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_check_EP_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_check_EP.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para activar/desactivar la búsqueda en el Espíritu de Profecía"
     End Sub
-    Private Sub av_check_EP_mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_EP.MouseLeave
+    Private Sub av_check_EP_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_EP.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_check_RV_mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_check_RV.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para activar/desactivar la búsqueda en la Biblia Reina Valera 1960"
     End Sub
-    Private Sub av_check_RV_mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_RV.MouseLeave
+    Private Sub av_check_RV_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_RV.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_busqueda_Mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_busqueda.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para iniciar la búsqueda"
     End Sub
-    Private Sub av_busqueda_Mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_busqueda.MouseLeave
+    Private Sub av_busqueda_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_busqueda.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_check_SEM_Mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_check_SEM.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para activar/desactivar la búsqueda por raiz semántica. Para obtener más información, presione el botón ""Inicio"""
     End Sub
-    Private Sub av_check_SEM_Mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_SEM.MouseLeave
+    Private Sub av_check_SEM_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_check_SEM.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_ComboBox_Mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_ComboBox.MouseMove
         ToolStripStatusLabel1.Text = "Haga click para elegir las opciones de búsquedas por palabras"
     End Sub
-    Private Sub av_ComboBox_Mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_ComboBox.MouseLeave
+    Private Sub av_ComboBox_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_ComboBox.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_limit_Mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_limit.MouseMove
         ToolStripStatusLabel1.Text = "Elegir el número de resultados por colección"
     End Sub
-    Private Sub av_limit_Mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_limit.MouseLeave
+    Private Sub av_limit_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_limit.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
     Private Sub av_TextBox_Mousemove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles av_TextBox.MouseMove
         ToolStripStatusLabel1.Text = "Escriba las palabras de búsqueda. No use símbolos ni puntuaciones"
     End Sub
-    Private Sub av_TextBox_Mousemove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_TextBox.MouseLeave
+    Private Sub av_TextBox_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles av_TextBox.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
-    Private Sub Opciones_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opciones.MouseMove
+    Private Sub Opciones_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opciones.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para acceder a las opciones"
     End Sub
-    Private Sub Opciones_Click2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opciones.MouseLeave
+    Private Sub Opciones_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opciones.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
-    Private Sub busqueda_rapida1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles busqueda_rapida1.MouseMove
+    Private Sub busqueda_rapida1_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles busqueda_rapida1.MouseMove
         ToolStripStatusLabel1.Text = "Búsqueda rápida, con las opciones más comunes"
     End Sub
-    Private Sub busqueda_rapida1_Click2(ByVal sender As Object, ByVal e As System.EventArgs) Handles busqueda_rapida1.MouseLeave
+    Private Sub busqueda_rapida1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles busqueda_rapida1.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
-    Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.MouseMove
+    Private Sub ToolStripButton2_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.MouseMove
         ToolStripStatusLabel1.Text = "Conocer acerca de ""Biblioteca Cristiana Adventista 2011"" y de www.sitio-autor.example"
     End Sub
-    Private Sub ToolStripButton2_Click2(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.MouseLeave
+    Private Sub ToolStripButton2_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
-    Private Sub mRichTextBox_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
+    Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
         ' The link text is opened by the shell's default handler for that kind of link.
         System.Diagnostics.Process.Start(e.LinkText)
     End Sub
@@ -593,7 +593,7 @@ Partial Public Class Form1
         CurrentBrowser.ShowPrintDialog()
     End Sub
 
-    Private Sub ToolStripButton2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         AboutBox1.ShowDialog()
     End Sub
 
@@ -608,7 +608,7 @@ Partial Public Class Form1
         Call SendKeys.Send("^f")
     End Sub
 
-    Private Sub Opciones_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Opciones.Click
+    Private Sub Opciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Opciones.Click
         Call Dialog2.ShowDialog()
     End Sub
 

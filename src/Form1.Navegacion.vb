@@ -48,7 +48,7 @@ Partial Public Class Form1
         ToolStripStatusLabel1.Text = "Navegue por Las colecciones y visualice directamente el libro o capítulo que desea haciendo doble click en el título"
     End Sub
 
-    Private Sub TreeView1_MouseMove2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView1.MouseLeave
+    Private Sub TreeView1_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView1.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -63,11 +63,11 @@ Partial Public Class Form1
         deshabilitar_botones()
     End Sub
 
-    Private Sub ToolStripButton4_Click2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseMove
+    Private Sub ToolStripButton4_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para acceder al capítulo siguiente del libro actual"
     End Sub
 
-    Private Sub ToolStripButton4_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseLeave
+    Private Sub ToolStripButton4_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -79,11 +79,11 @@ Partial Public Class Form1
         deshabilitar_botones()
     End Sub
 
-    Private Sub ToolStripButton3_Click2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseMove
+    Private Sub ToolStripButton3_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para acceder al capítulo anterior del libro actual"
     End Sub
 
-    Private Sub ToolStripButton3_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseLeave
+    Private Sub ToolStripButton3_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -155,11 +155,11 @@ Partial Public Class Form1
         TreeView1.ExpandAll()
     End Sub
 
-    Private Sub ToolStripButton6_Click2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.MouseMove
+    Private Sub ToolStripButton6_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.MouseMove
         ToolStripStatusLabel1.Text = "Haga Click para expandir todo el árbol de colecciones"
     End Sub
 
-    Private Sub ToolStripButton6_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.MouseLeave
+    Private Sub ToolStripButton6_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -258,7 +258,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub TabControl1_MouseMove2(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.MouseLeave
+    Private Sub TabControl1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 
@@ -268,11 +268,11 @@ Partial Public Class Form1
         TreeView1.CollapseAll()
     End Sub
 
-    Private Sub ToolStripButton5_Click2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.MouseMove
+    Private Sub ToolStripButton5_MouseMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.MouseMove
         ToolStripStatusLabel1.Text = "Haga click para contraer todo el árbol de colecciones"
     End Sub
 
-    Private Sub ToolStripButton5_Click3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.MouseLeave
+    Private Sub ToolStripButton5_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.MouseLeave
         ToolStripStatusLabel1.Text = ""
     End Sub
 

@@ -42,7 +42,7 @@ Public Class BusquedaTests
         Assert.Contains("id=""ep|amor|", pagina)
         ' The same search again, by Enter in the box, selects its tab.
         f.TabControl1.SelectedIndex = 0
-        Llamar(f, "busqueda_rapida1_enter", f.busqueda_rapida1, New KeyEventArgs(Keys.Enter))
+        Llamar(f, "busqueda_rapida1_KeyUp", f.busqueda_rapida1, New KeyEventArgs(Keys.Enter))
         Assert.Equal(2, f.TabControl1.TabCount)
         Assert.Equal("Resultados: amor    ", f.TabControl1.SelectedTab.Text)
         f.Close()
