@@ -21,20 +21,19 @@ Partial Public Class Form1
     Private Sub mostrar_resultados(ByVal palabra As String, ByVal navegador As WebBrowser, ByVal pestaña As Integer, ByVal opciones As opciones_de_busqueda)
 
         'ESTABLECEMOS LAS VARIABLES
-        Dim todoslosdocumentos As Boolean = True
         Dim analizador As Analyzer
-        Dim parserquery_ep As QueryParser
+        Dim parserquery As QueryParser
         Dim searchercba, searcherdba, searcherep, searcherrv As IndexSearcher
         Dim frasevariable As String
-        Dim palabra_query_ep As String = palabra_to_query(palabra, opciones)
-        Dim queryString_ep As String = "texto:" & palabra_query_ep
+        Dim palabra_query As String = palabra_to_query(palabra, opciones)
+        Dim queryString_ep As String = "texto:" & palabra_query
         Dim queryResultscba, queryResultsdba, queryResultsep, queryResultsrv As TopDocs
         Dim documento_ep, documento_rv, documento_dba, documento_cba As Document
-        Dim query_ep, queryep_todos As Query
+        Dim consulta, queryep_todos As Query
         Dim dir_ep, dir_rv, dir_dba, dir_cba As DirectoryInfo
         Dim todosreemplazo As String
-        Dim html_resultados_ep As String
-        Dim readerepST, readerrvST, readerdbaST, readercbaST As IndexReader
+        Dim html_resultados As String
+        Dim reader_ep, reader_rv, reader_dba, reader_cba As IndexReader
         Dim html_todoslosdoc As String
         Dim pagestring As String
         Dim fsd, rsd, dbasd, cbasd As Store.Directory
@@ -79,19 +78,19 @@ Partial Public Class Form1
             'Usamos el CIAIAnalyser para analizar y tokenizar
             analizador = New MassiveAnalyzer.CIAIAnalyser()
             'Leemos todos los documentos
-            readerepST = IndexReader.Open(fsd)
+            reader_ep = IndexReader.Open(fsd)
             ' The readers are read-only; IndexReader.Open throws when the
             ' directory holds no index.
-            readerrvST = IndexReader.Open(rsd)
-            readerdbaST = IndexReader.Open(dbasd)
-            readercbaST = IndexReader.Open(cbasd)
+            reader_rv = IndexReader.Open(rsd)
+            reader_dba = IndexReader.Open(dbasd)
+            reader_cba = IndexReader.Open(cbasd)
 
             'Abrimos los indexadores
-            searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
-            searcherrv = New Lucene.Net.Search.IndexSearcher(readerrvST)
-            searcherdba = New Lucene.Net.Search.IndexSearcher(readerdbaST)
-            searchercba = New Lucene.Net.Search.IndexSearcher(readercbaST)
-        ElseIf opciones.raiz_semantica = todoslosdocumentos Then
+            searcherep = New Lucene.Net.Search.IndexSearcher(reader_ep)
+            searcherrv = New Lucene.Net.Search.IndexSearcher(reader_rv)
+            searcherdba = New Lucene.Net.Search.IndexSearcher(reader_dba)
+            searchercba = New Lucene.Net.Search.IndexSearcher(reader_cba)
+        ElseIf opciones.raiz_semantica = True Then
             'Declaramos el fichero de donde debe leer
             dir_ep = New DirectoryInfo(lucenePath_EP)
             dir_rv = New DirectoryInfo(lucenePath_RV)
@@ -104,15 +103,15 @@ Partial Public Class Form1
             'Usamos el SnowballAnalyser con el idioma español para analizar y tokenizar
             analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer(Lucene.Net.Util.LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS)
             'Leemos los documentos de los indexadores
-            readerepST = IndexReader.Open(fsd)
-            readerrvST = IndexReader.Open(rsd)
-            readerdbaST = IndexReader.Open(dbasd)
-            readercbaST = IndexReader.Open(cbasd)
+            reader_ep = IndexReader.Open(fsd)
+            reader_rv = IndexReader.Open(rsd)
+            reader_dba = IndexReader.Open(dbasd)
+            reader_cba = IndexReader.Open(cbasd)
             'Abrimos los indexadores
-            searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
-            searcherrv = New Lucene.Net.Search.IndexSearcher(readerrvST)
-            searcherdba = New Lucene.Net.Search.IndexSearcher(readerdbaST)
-            searchercba = New Lucene.Net.Search.IndexSearcher(readercbaST)
+            searcherep = New Lucene.Net.Search.IndexSearcher(reader_ep)
+            searcherrv = New Lucene.Net.Search.IndexSearcher(reader_rv)
+            searcherdba = New Lucene.Net.Search.IndexSearcher(reader_dba)
+            searchercba = New Lucene.Net.Search.IndexSearcher(reader_cba)
         Else
             'Declaramos el fichero de donde debe leer
             dir_ep = New DirectoryInfo(lucenePath_EP)
@@ -126,25 +125,25 @@ Partial Public Class Form1
             'Usamos el SnowballAnalyser con el idioma español para analizar y tokenizar
             analizador = New Lucene.Net.Analysis.Snowball.SnowballAnalyzer(Lucene.Net.Util.LuceneVersion.LUCENE_48, "Spanish", Palabras_constantes.STOP_WORDS)
             'Leemos los documentos de los indexadores
-            readerepST = IndexReader.Open(fsd)
-            readerrvST = IndexReader.Open(rsd)
-            readerdbaST = IndexReader.Open(dbasd)
-            readercbaST = IndexReader.Open(cbasd)
+            reader_ep = IndexReader.Open(fsd)
+            reader_rv = IndexReader.Open(rsd)
+            reader_dba = IndexReader.Open(dbasd)
+            reader_cba = IndexReader.Open(cbasd)
             'Abrimos los indexadores
-            searcherep = New Lucene.Net.Search.IndexSearcher(readerepST)
-            searcherrv = New Lucene.Net.Search.IndexSearcher(readerrvST)
-            searcherdba = New Lucene.Net.Search.IndexSearcher(readerdbaST)
-            searchercba = New Lucene.Net.Search.IndexSearcher(readercbaST)
+            searcherep = New Lucene.Net.Search.IndexSearcher(reader_ep)
+            searcherrv = New Lucene.Net.Search.IndexSearcher(reader_rv)
+            searcherdba = New Lucene.Net.Search.IndexSearcher(reader_dba)
+            searchercba = New Lucene.Net.Search.IndexSearcher(reader_cba)
         End If
 
         'Establecemos el parser
-        parserquery_ep = New QueryParser(Lucene.Net.Util.LuceneVersion.LUCENE_48, "texto", analizador)
+        parserquery = New QueryParser(Lucene.Net.Util.LuceneVersion.LUCENE_48, "texto", analizador)
         ' Parse throws ParseException on query syntax it cannot read, and nothing in this method
         ' catches it.
-        query_ep = parserquery_ep.Parse(palabra_query_ep)
+        consulta = parserquery.Parse(palabra_query)
         ' Only the EP search uses this query with the book exclusions; RV, DBA, CBA and every
-        ' highlighter use query_ep, which has no NOT libro clauses.
-        queryep_todos = parserquery_ep.Parse(queryString_ep)
+        ' highlighter use consulta, which has no NOT libro clauses.
+        queryep_todos = parserquery.Parse(queryString_ep)
 
         'Hacemos la BÚSQUEDA Y GUARDAMOS LA LISTA EN LOS DIFERENTES
         'SCOREDOCS
@@ -163,17 +162,17 @@ Partial Public Class Form1
             texto_total_hits_footer = texto_total_hits_footer & "<tr><td><font face=""Calibri"" size=""2""><strong>RESULTADOS TOTALES ESPÍRITU DE PROFECÍA: </strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"">" & numero_totales_ep & " (mostrando " & minimo(numero_totales_ep, opciones.limite_resultados) & ")</font></div></td></tr>"
         End If
         If opciones.check_RV = True Then
-            queryResultsrv = searcherrv.Search(query_ep, opciones.limite_resultados)
+            queryResultsrv = searcherrv.Search(consulta, opciones.limite_resultados)
             numero_totales_rv = queryResultsrv.totalHits
             texto_total_hits_footer = texto_total_hits_footer & "<tr><td><font face=""Calibri"" size=""2""><strong>RESULTADOS TOTALES BIBLIA REINA VALERA 1960: </strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"">" & numero_totales_rv & " (mostrando " & minimo(numero_totales_rv, opciones.limite_resultados) & ")</font></div></td></tr>"
         End If
         If opciones.check_DBA = True Then
-            queryResultsdba = searcherdba.Search(query_ep, opciones.limite_resultados)
+            queryResultsdba = searcherdba.Search(consulta, opciones.limite_resultados)
             numero_totales_dba = queryResultsdba.totalHits
             texto_total_hits_footer = texto_total_hits_footer & "<tr><td><font face=""Calibri"" size=""2""><strong>RESULTADOS TOTALES DICCIONARIO BÍBLICO ADVENTISTA: </strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"">" & numero_totales_dba & " (mostrando " & minimo(numero_totales_dba, opciones.limite_resultados) & ")</font></div></td></tr>"
         End If
         If opciones.check_CBA = True Then
-            queryResultscba = searchercba.Search(query_ep, opciones.limite_resultados)
+            queryResultscba = searchercba.Search(consulta, opciones.limite_resultados)
             numero_totales_cba = queryResultscba.totalHits
             texto_total_hits_footer = texto_total_hits_footer & "<tr><td><font face=""Calibri"" size=""2""><strong>RESULTADOS TOTALES COMENTARIO BÍBLICO ADVENTISTA: </strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"">" & numero_totales_cba & " (mostrando " & minimo(numero_totales_cba, opciones.limite_resultados) & ")</font></div></td></tr>"
         End If
@@ -182,7 +181,7 @@ Partial Public Class Form1
         Dim contador_general_resultados As Integer = 0
         ' The template is read from disk on every call; pagestring keeps the unfilled copy for
         ' each hit.
-        displayresult = New System.IO.StreamReader(displayresults_ep)
+        displayresult = New System.IO.StreamReader(path_displayresults)
         pagestring = displayresult.ReadToEnd
         displayresult.Close()
         html_todoslosdoc = pagestring
@@ -199,7 +198,7 @@ Partial Public Class Form1
             tiporesultado = tiporesultado & " <font color=""#E87711"">(coincidencia semántica exacta)</font>"
         End If
 
-        html_resultados_ep = "<font face=""Calibri"" size=""2""><table width=""100%"" border=""1"" cellpadding=""5"" cellspacing=""0"" bordercolor=""#8791D1"" bgcolor=""#DEE4FE""><tr><td width=""51%"" height=""15""><font face=""Calibri"" size=""2""><strong>MODO DE BÚSQUEDA:</strong></font></td><td width=""49%""><div align=""center""><font face=""Calibri"" size=""2""><strong>" & tiporesultado & "</strong></font></div></td></tr><tr><td><font face=""Calibri"" size=""2""><strong>TÉRMINO DE BÚSQUEDA:<br></strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"" style=""background-color:#66FFFF"">" & palabra & "</font></div></td></tr>" & texto_total_hits_footer & "</table>"
+        html_resultados = "<font face=""Calibri"" size=""2""><table width=""100%"" border=""1"" cellpadding=""5"" cellspacing=""0"" bordercolor=""#8791D1"" bgcolor=""#DEE4FE""><tr><td width=""51%"" height=""15""><font face=""Calibri"" size=""2""><strong>MODO DE BÚSQUEDA:</strong></font></td><td width=""49%""><div align=""center""><font face=""Calibri"" size=""2""><strong>" & tiporesultado & "</strong></font></div></td></tr><tr><td><font face=""Calibri"" size=""2""><strong>TÉRMINO DE BÚSQUEDA:<br></strong></font></td><td><div align=""center""><font face=""Calibri"" size=""2"" style=""background-color:#66FFFF"">" & palabra & "</font></div></td></tr>" & texto_total_hits_footer & "</table>"
         ' queryResultsep is assigned only when check_EP is True, so this block must stay under the
         ' same condition as the search above.
         If opciones.check_EP = True Then
@@ -207,12 +206,12 @@ Partial Public Class Form1
             ' the ids hides, hidesRV, hidesDBA and hidesCBA must stay distinct and match the
             ' getElementById call in each header's checkbox script.
             If queryResultsep.totalHits <> 0 Then
-                html_resultados_ep = html_resultados_ep & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hides').style.display = 'none';} else {document.getElementById('hides').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL ESPÍRITU DE PROFECÍA</strong></font></div></td></tr></table></td></tr></table><br><br>"
+                html_resultados = html_resultados & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hides').style.display = 'none';} else {document.getElementById('hides').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL ESPÍRITU DE PROFECÍA</strong></font></div></td></tr></table></td></tr></table><br><br>"
             End If
-            html_resultados_ep = html_resultados_ep & "<div id=""hides"">"
-            For Each limiteresultados As ScoreDoc In queryResultsep.scoreDocs
-                'Obtenemos el número de limiteresultados
-                documento_ep = searcherep.Doc(limiteresultados.doc) 'Recuperamos para saber su contenido
+            html_resultados = html_resultados & "<div id=""hides"">"
+            For Each resultado As ScoreDoc In queryResultsep.scoreDocs
+                'Obtenemos el número de resultado
+                documento_ep = searcherep.Doc(resultado.doc) 'Recuperamos para saber su contenido
                 ' The counter runs across all four sections so each #ID# is unique in the page;
                 ' with 50 EP hits shown, the first RV hit gets 51.
                 contador_general_resultados = contador_general_resultados + 1
@@ -222,68 +221,68 @@ Partial Public Class Form1
                 ' #REF# packs source, search term, Lucene document number and the order flag,
                 ' separated by "|"; the flag is written as "True" or "False". The document number
                 ' identifies a document only within the index opened here.
-                todosreemplazo = todosreemplazo.Replace("#REF#", "ep|" & palabra & "|" & limiteresultados.doc & "|" & opciones.orden_exacto)
+                todosreemplazo = todosreemplazo.Replace("#REF#", "ep|" & palabra & "|" & resultado.doc & "|" & opciones.orden_exacto)
                 If opciones.orden_exacto = True Then
                     frasevariable = fragmento_highlight_exacto(documento_ep.Get("texto"), palabra, False)
                     ' The literal string "FALSE" from the exact-order highlighter means it
                     ' produced no excerpt; fall back to query-based highlighting so the hit still
                     ' shows text.
-                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_ep.Get("texto"), query_ep, readerepST, analizador, False)
+                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_ep.Get("texto"), consulta, reader_ep, analizador, False)
                 Else
-                    frasevariable = fragmento_highlight(documento_ep.Get("texto"), query_ep, readerepST, analizador, False)
+                    frasevariable = fragmento_highlight(documento_ep.Get("texto"), consulta, reader_ep, analizador, False)
                 End If
                 html_todoslosdoc = todosreemplazo
                 ' #TEXTO# is filled last, so marker text inside an excerpt is left as it is;
                 ' values inserted earlier, such as libro and capitulo, still pass through the
                 ' later replaces.
                 todosreemplazo = html_todoslosdoc.Replace("#TEXTO#", frasevariable)
-                html_resultados_ep = html_resultados_ep & todosreemplazo
+                html_resultados = html_resultados & todosreemplazo
                 ' Reset to the clean template so the next hit gets fresh placeholders; without
                 ' this every later hit would reuse the first hit's filled-in text and repeat it.
                 html_todoslosdoc = pagestring
             Next
-            html_resultados_ep = html_resultados_ep & "</div>"
+            html_resultados = html_resultados & "</div>"
         End If
 
         'Versículos de la Bilbia
         If opciones.check_RV = True Then
             If queryResultsrv.totalHits <> 0 Then
-                html_resultados_ep = html_resultados_ep & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesRV').style.display = 'none';} else {document.getElementById('hidesRV').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN LA BIBLIA REINA VALERA 1960</strong></font></div></td></tr></table></td></tr></table><br><br>"
+                html_resultados = html_resultados & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesRV').style.display = 'none';} else {document.getElementById('hidesRV').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN LA BIBLIA REINA VALERA 1960</strong></font></div></td></tr></table></td></tr></table><br><br>"
             End If
-            html_resultados_ep = html_resultados_ep & "<div id=""hidesRV"">"
-            For Each limiteresultados As ScoreDoc In queryResultsrv.scoreDocs
-                'Obtenemos el número de limiteresultados
-                documento_rv = searcherrv.Doc(limiteresultados.doc) 'Recuperamos para saber su contenido
+            html_resultados = html_resultados & "<div id=""hidesRV"">"
+            For Each resultado As ScoreDoc In queryResultsrv.scoreDocs
+                'Obtenemos el número de resultado
+                documento_rv = searcherrv.Doc(resultado.doc) 'Recuperamos para saber su contenido
                 contador_general_resultados = contador_general_resultados + 1
                 ' The RV index stores the book as a number that is mapped to its name; a stored
                 ' value that is not numeric makes CInt throw.
                 todosreemplazo = html_todoslosdoc.Replace("#ENCONTRADO#", "<font size=""2""><strong>LIBRO: </strong></font><font size=""2"" color=""#C24B03""> " & Palabras_constantes.get_libro_rv(CInt(documento_rv.Get("libro"))) & " </font><font size=""2""><strong>CAPÍTULO: </strong></font><font size=""2"" color=""#C24B03"">  " & documento_rv.Get("capitulo") & "</font>")
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#ID#", contador_general_resultados)
-                todosreemplazo = todosreemplazo.Replace("#REF#", "rv|" & palabra & "|" & limiteresultados.doc & "|" & opciones.orden_exacto)
+                todosreemplazo = todosreemplazo.Replace("#REF#", "rv|" & palabra & "|" & resultado.doc & "|" & opciones.orden_exacto)
                 If opciones.orden_exacto = True Then
                     frasevariable = fragmento_highlight_exacto(documento_rv.Get("texto"), palabra, False)
-                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_rv.Get("texto"), query_ep, readerrvST, analizador, False)
+                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_rv.Get("texto"), consulta, reader_rv, analizador, False)
                 Else
-                    frasevariable = fragmento_highlight(documento_rv.Get("texto"), query_ep, readerrvST, analizador, False)
+                    frasevariable = fragmento_highlight(documento_rv.Get("texto"), consulta, reader_rv, analizador, False)
                 End If
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#TEXTO#", frasevariable)
-                html_resultados_ep = html_resultados_ep & todosreemplazo
+                html_resultados = html_resultados & todosreemplazo
                 html_todoslosdoc = pagestring
             Next
-            html_resultados_ep = html_resultados_ep & "</div>"
+            html_resultados = html_resultados & "</div>"
         End If
 
         'Términos del diccionario bíblico adventista
         If opciones.check_DBA = True Then
             If queryResultsdba.totalHits <> 0 Then
-                html_resultados_ep = html_resultados_ep & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesDBA').style.display = 'none';} else {document.getElementById('hidesDBA').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL DICCIONARIO BÍBLICO ADVENTISTA</strong></font></div></td></tr></table></td></tr></table><br><br>"
+                html_resultados = html_resultados & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesDBA').style.display = 'none';} else {document.getElementById('hidesDBA').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL DICCIONARIO BÍBLICO ADVENTISTA</strong></font></div></td></tr></table></td></tr></table><br><br>"
             End If
-            html_resultados_ep = html_resultados_ep & "<div id=""hidesDBA"">"
-            For Each limiteresultados As ScoreDoc In queryResultsdba.scoreDocs
-                'Obtenemos el número de limiteresultados
-                documento_dba = searcherdba.Doc(limiteresultados.doc) 'Recuperamos para saber su contenido
+            html_resultados = html_resultados & "<div id=""hidesDBA"">"
+            For Each resultado As ScoreDoc In queryResultsdba.scoreDocs
+                'Obtenemos el número de resultado
+                documento_dba = searcherdba.Doc(resultado.doc) 'Recuperamos para saber su contenido
                 contador_general_resultados = contador_general_resultados + 1
                 ' Exact, accent- and case-sensitive match against the stored libro value; only
                 ' that entry is labelled as book and chapter, every other entry as letter and
@@ -295,61 +294,61 @@ Partial Public Class Form1
                 End If
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#ID#", contador_general_resultados)
-                todosreemplazo = todosreemplazo.Replace("#REF#", "dba|" & palabra & "|" & limiteresultados.doc & "|" & opciones.orden_exacto)
+                todosreemplazo = todosreemplazo.Replace("#REF#", "dba|" & palabra & "|" & resultado.doc & "|" & opciones.orden_exacto)
                 If opciones.orden_exacto = True Then
                     frasevariable = fragmento_highlight_exacto(documento_dba.Get("texto"), palabra, False)
-                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_dba.Get("texto"), query_ep, readerdbaST, analizador, False)
+                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_dba.Get("texto"), consulta, reader_dba, analizador, False)
                 Else
-                    frasevariable = fragmento_highlight(documento_dba.Get("texto"), query_ep, readerdbaST, analizador, False)
+                    frasevariable = fragmento_highlight(documento_dba.Get("texto"), consulta, reader_dba, analizador, False)
                 End If
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#TEXTO#", frasevariable)
-                html_resultados_ep = html_resultados_ep & todosreemplazo
+                html_resultados = html_resultados & todosreemplazo
                 html_todoslosdoc = pagestring
             Next
-            html_resultados_ep = html_resultados_ep & "</div>"
+            html_resultados = html_resultados & "</div>"
         End If
 
         'Términos del comentario bíblico adventista
         If opciones.check_CBA = True Then
             If queryResultscba.totalHits <> 0 Then
-                html_resultados_ep = html_resultados_ep & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesCBA').style.display = 'none';} else {document.getElementById('hidesCBA').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL COMENTARIO BÍBLICO ADVENTISTA</strong></font></div></td></tr></table></td></tr></table><br><br>"
+                html_resultados = html_resultados & "<br><table width=""100%"" height=""5"" border=""1"" cellspacing=""0"" cellpadding=""7"" bordercolor=""#0E55A3""><tr><td width=""100%"" bgcolor=""#F8F7D6""><table width=""91%"" border=""0"" cellspacing=""0"" cellpadding=""0""><tr><td width=""11%""><label><input type=""checkbox"" name=""checkbox"" value=""checkbox"" onClick=""javascript: if (this.checked==1){document.getElementById('hidesCBA').style.display = 'none';} else {document.getElementById('hidesCBA').style.display = 'block';}"" ><font face=""Calibri"" size=""2""><strong>Ocultar</strong></font></label></td><td width=""89%""><div align=""center""><font color =""#0E55A3"" face=""Calibri"" size=""3""><strong>BÚSQUEDAS EN EL COMENTARIO BÍBLICO ADVENTISTA</strong></font></div></td></tr></table></td></tr></table><br><br>"
             End If
-            html_resultados_ep = html_resultados_ep & "<div id=""hidesCBA"">"
-            For Each limiteresultados As ScoreDoc In queryResultscba.scoreDocs
-                'Obtenemos el número de limiteresultados
-                documento_cba = searchercba.Doc(limiteresultados.doc) 'Recuperamos para saber su contenido
+            html_resultados = html_resultados & "<div id=""hidesCBA"">"
+            For Each resultado As ScoreDoc In queryResultscba.scoreDocs
+                'Obtenemos el número de resultado
+                documento_cba = searchercba.Doc(resultado.doc) 'Recuperamos para saber su contenido
                 contador_general_resultados = contador_general_resultados + 1
                 todosreemplazo = html_todoslosdoc.Replace("#ENCONTRADO#", "<font size=""2""><strong>LIBRO: </strong></font><font size=""2"" color=""#C24B03""> " & documento_cba.Get("libro") & " </font><font size=""2""><strong>CAPÍTULO: </strong></font><font size=""2"" color=""#C24B03"">  " & documento_cba.Get("capitulo") & "</font>")
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#ID#", contador_general_resultados)
-                todosreemplazo = todosreemplazo.Replace("#REF#", "cba|" & palabra & "|" & limiteresultados.doc & "|" & opciones.orden_exacto)
+                todosreemplazo = todosreemplazo.Replace("#REF#", "cba|" & palabra & "|" & resultado.doc & "|" & opciones.orden_exacto)
                 If opciones.orden_exacto = True Then
                     frasevariable = fragmento_highlight_exacto(documento_cba.Get("texto"), palabra, False)
-                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_cba.Get("texto"), query_ep, readercbaST, analizador, False)
+                    If frasevariable = "FALSE" Then frasevariable = fragmento_highlight(documento_cba.Get("texto"), consulta, reader_cba, analizador, False)
                 Else
-                    frasevariable = fragmento_highlight(documento_cba.Get("texto"), query_ep, readercbaST, analizador, False)
+                    frasevariable = fragmento_highlight(documento_cba.Get("texto"), consulta, reader_cba, analizador, False)
                 End If
                 html_todoslosdoc = todosreemplazo
                 todosreemplazo = html_todoslosdoc.Replace("#TEXTO#", frasevariable)
-                html_resultados_ep = html_resultados_ep & todosreemplazo
+                html_resultados = html_resultados & todosreemplazo
                 html_todoslosdoc = pagestring
             Next
-            html_resultados_ep = html_resultados_ep & "</div>"
+            html_resultados = html_resultados & "</div>"
         End If
         ' Closes the font tag opened at the start of the summary table.
-        html_resultados_ep = html_resultados_ep & "</font>"
-        readerepST.Dispose()
-        readerrvST.Dispose()
-        readerdbaST.Dispose()
-        readercbaST.Dispose()
+        html_resultados = html_resultados & "</font>"
+        reader_ep.Dispose()
+        reader_rv.Dispose()
+        reader_dba.Dispose()
+        reader_cba.Dispose()
         fsd.Dispose()
         rsd.Dispose()
         dbasd.Dispose()
         cbasd.Dispose()
 
         'Mostramos los resultados
-        navegador.DocumentText = html_resultados_ep
+        navegador.DocumentText = html_resultados
         TabControl1.SelectedIndex = pestaña
         cambio_focus()
     End Sub

@@ -82,7 +82,7 @@ Partial Public Class Form1
     ''' whatever the current working directory is. Field initializers run before the constructor
     ''' body, so these are set before InitializeComponent.
     ''' </summary>
-    Private displayresults_ep As String = System.Windows.Forms.Application.StartupPath & "\dat\displayresults.dat"
+    Private path_displayresults As String = System.Windows.Forms.Application.StartupPath & "\dat\displayresults.dat"
     Private path_header1 As String = System.Windows.Forms.Application.StartupPath & "\dat\header1.dat"
     Private main_index As String = System.Windows.Forms.Application.StartupPath & "\dat\main_index.dat"
 
