@@ -30,9 +30,9 @@ Partial Public Class Form1
 
         ' The single space stays when the page has no table, so IndexOf("true") fails and the tree
         ' is left alone.
-        Dim nombre_libro_a_buscar = " "
+        Dim id_tabla = " "
         Dim bbdd_a_buscar = "ep"
-        Dim nombre_capitulo_a_buscar = ""
+        Dim nombre_libro_a_buscar = ""
 
 
         Dim obj As New WebBrowser
@@ -44,61 +44,61 @@ Partial Public Class Form1
         ' index gives "true|rv|" & libro & "|42". The "true" check and the split below rely on
         ' that form.
         For Each ele In documento.GetElementsByTagName("table")
-            nombre_libro_a_buscar = ele.id
+            id_tabla = ele.id
             Exit For
         Next
 
         ' A table without an id yields Nothing; it is turned into "" so IndexOf can run.
-        If nombre_libro_a_buscar Is Nothing Then
-            nombre_libro_a_buscar = ""
+        If id_tabla Is Nothing Then
+            id_tabla = ""
         End If
 
-        If nombre_libro_a_buscar.IndexOf("true") > -1 Then
+        If id_tabla.IndexOf("true") > -1 Then
 
 
             Dim array As String()
-            array = Split(nombre_libro_a_buscar, "|")
+            array = Split(id_tabla, "|")
 
             ' Only the Reina Valera key maps the stored book through get_libro_rv, because the
             ' tree shows that name; the other collections compare the stored book directly. An
             ' unknown key keeps bbdd_a_buscar as "ep".
             If array(1) = "ep" Then
                 bbdd_a_buscar = "Libros del Espíritu de Profecía"
-                nombre_capitulo_a_buscar = array(2)
+                nombre_libro_a_buscar = array(2)
             ElseIf array(1) = "rv" Then
                 bbdd_a_buscar = "Biblia Reina Valera 1960"
-                nombre_capitulo_a_buscar = get_libro_rv(array(2))
+                nombre_libro_a_buscar = get_libro_rv(array(2))
             ElseIf array(1) = "dba" Then
                 bbdd_a_buscar = "Diccionario Bíblico Adventista"
-                nombre_capitulo_a_buscar = array(2)
+                nombre_libro_a_buscar = array(2)
             ElseIf array(1) = "cba" Then
                 bbdd_a_buscar = "Comentario Bíblico Adventista"
-                nombre_capitulo_a_buscar = array(2)
+                nombre_libro_a_buscar = array(2)
             End If
 
-            Dim lol As Object
-            For Each lol In TreeView1.Nodes
-                If lol.text = bbdd_a_buscar Then
-                    Dim lol2 As Object
-                    For Each lol2 In lol.nodes
+            Dim coleccion As Object
+            For Each coleccion In TreeView1.Nodes
+                If coleccion.text = bbdd_a_buscar Then
+                    Dim libro As Object
+                    For Each libro In coleccion.nodes
                         ' Chapter text is compared ignoring case.
-                        If String.Compare(lol2.text, nombre_capitulo_a_buscar, True) = 0 Then
+                        If String.Compare(libro.text, nombre_libro_a_buscar, True) = 0 Then
                             TreeView1.Select()
-                            TreeView1.Nodes.Item(lol.index).expand()
-                            TreeView1.Nodes.Item(lol.index).nodes(lol2.index).expand()
-                            Dim lol3 As Object
-                            For Each lol3 In lol2.nodes
+                            TreeView1.Nodes.Item(coleccion.index).expand()
+                            TreeView1.Nodes.Item(coleccion.index).nodes(libro.index).expand()
+                            Dim capitulo As Object
+                            For Each capitulo In libro.nodes
                                 ' Leaves are matched by Name, which holds the Lucene document
                                 ' number read back in childnode_to_webbrowser.
-                                If lol3.name = array(3) Then
-                                    TreeView1.SelectedNode = TreeView1.Nodes.Item(lol.index).nodes(lol2.index).nodes(lol3.index)
+                                If capitulo.name = array(3) Then
+                                    TreeView1.SelectedNode = TreeView1.Nodes.Item(coleccion.index).nodes(libro.index).nodes(capitulo.index)
                                 End If
                             Next
                         End If
                     Next
                 Else
                     ' Every root other than the open tab's collection is collapsed.
-                    lol.collapse()
+                    coleccion.collapse()
                 End If
             Next
 

@@ -195,7 +195,7 @@ Partial Public Class Form1
             texto = texto.Replace("#OUTDEF#", "")
         End If
 
-        Dim resunltado As String = "FALSE"
+        Dim resultado As String = "FALSE"
         Dim pre_parrafo As String
         Dim temp_texto As String = quitar_acentos(texto)
         Dim temp_palabra As String = quitar_acentos(palabra)
@@ -259,17 +259,17 @@ Partial Public Class Form1
                         i1 = texto.IndexOf(parrafo, StringComparison.CurrentCultureIgnoreCase) - 190
                     End If
                     If texto.IndexOf(parrafo, StringComparison.CurrentCultureIgnoreCase) + parrafo.Length + 190 > texto.Length Then
-                        resunltado = texto.Substring(i1)
+                        resultado = texto.Substring(i1)
                     Else
                         i2 = texto.IndexOf(parrafo, StringComparison.CurrentCultureIgnoreCase) + parrafo.Length + 190
-                        resunltado = texto.Substring(i1, i2 - i1)
+                        resultado = texto.Substring(i1, i2 - i1)
                     End If
 
-                    resunltado = "..." & resunltado & "..."
-                    resunltado = resunltado.Replace(parrafo, "<strong><font style=""background-color:#66FFFF"">" & parrafo & "</font></strong>")
+                    resultado = "..." & resultado & "..."
+                    resultado = resultado.Replace(parrafo, "<strong><font style=""background-color:#66FFFF"">" & parrafo & "</font></strong>")
                 Else
                     ' Replace marks every occurrence of the paragraph, not only the first match.
-                    resunltado = texto.Replace(parrafo, "<strong><font style=""background-color:#66FFFF"">" & parrafo & "</font></strong>")
+                    resultado = texto.Replace(parrafo, "<strong><font style=""background-color:#66FFFF"">" & parrafo & "</font></strong>")
                 End If
 
                 found = True
@@ -281,7 +281,7 @@ Partial Public Class Form1
                 i = f1 + palabras(0).Length
             End If
         End While
-        Return resunltado
+        Return resultado
     End Function
 
     Private Sub busqueda_rapida1_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles busqueda_rapida1.MouseHover
