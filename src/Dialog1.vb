@@ -133,10 +133,7 @@ Public Class Dialog1
         'BOOK INSERTION STARTS
 
         Dim chapter As Integer = 1
-        Dim page As Integer = 1
 
-        Dim chapter_text As String = ""
-        Dim verse_text As String = ""
         Dim page_text As String = ""
 
         Dim lucene_dir As DirectoryInfo
@@ -239,21 +236,15 @@ Public Class Dialog1
         Dim index_dir_localhost As Store.Directory
         Dim writer_localhost As IndexWriter
 
-        Dim m_Document As Document
         Dim ReaderDoc As Document
 
 
         Dim chapter As New Integer
         Dim book As New Integer
-        Dim page As Integer = 0
         Dim chapter_text As String = ""
         Dim book_text As String = ""
-        Dim page_text As String = ""
-        Dim verse_text As String = ""
         Dim actual_book As String = ""
-        Dim actual_chapter As String = ""
         Dim chapter_counter As Integer = 1
-        Dim IrDoc = 0
 
         '********************************************************
 
@@ -279,7 +270,6 @@ Public Class Dialog1
         ' depend on its numbering.
         Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
-        m_Document = New Document
         For doc = 0 To 2142
 
             ReaderDoc = ir.Document(doc)
@@ -793,20 +783,15 @@ Public Class Dialog1
         Dim index_dir_localhost As Store.Directory
         Dim writer_localhost As IndexWriter
 
-        Dim m_Document As Document
         Dim ReaderDoc As Document
 
         Dim chapter As New Integer
         Dim book As New Integer
-        Dim page As Integer = 0
         Dim chapter_text As String = ""
         Dim book_text As String = ""
         Dim page_text As String = ""
-        Dim verse_text As String = ""
         Dim actual_book As String = ""
-        Dim actual_chapter As String = ""
         Dim chapter_counter As Integer = 1
-        Dim IrDoc = 0
 
         '********************************************************
 
@@ -827,7 +812,6 @@ Public Class Dialog1
 
         Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
-        m_Document = New Document
         ' Documents 0 to 3 are the introduction. Their book title is fixed regardless of the LIBRO
         ' value.
         For doc = 0 To 3
@@ -1132,21 +1116,15 @@ Public Class Dialog1
         Dim index_dir_localhost As Store.Directory
         Dim writer_localhost As IndexWriter
 
-        Dim m_Document As Document
         Dim ReaderDoc As Document
 
         Dim chapter As New Integer
-        Dim book As New Integer
-        Dim page As Integer = 0
         Dim chapter_text As String = ""
         Dim book_text As String = ""
         Dim section_text As String = ""
         Dim page_text As String = ""
-        Dim verse_text As String = ""
         Dim actual_book As String = ""
-        Dim actual_chapter As String = ""
         Dim chapter_counter As Integer = 1
-        Dim IrDoc = 0
 
         '********************************************************
 
@@ -1166,7 +1144,6 @@ Public Class Dialog1
 
         Dim ir As Lucene.Net.Index.IndexReader = Lucene.Net.Index.IndexReader.Open(index_dir2)
 
-        m_Document = New Document
 
         ' Documents are read from 0 to NumDocs - 1. NumDocs counts only live documents, so this
         ' walks the whole index only when the old index has no deletions.

@@ -35,7 +35,7 @@ Partial Public Class Form1
         Dim nombre_libro_a_buscar = ""
 
 
-        Dim obj As New WebBrowser
+        Dim obj As WebBrowser
         obj = TabControl1.SelectedTab.Controls(0)
         Dim ele As Object
         Dim documento As HtmlDocument = obj.Document
@@ -179,7 +179,7 @@ Partial Public Class Form1
             ' The index is opened read-only.
             Dim reader As IndexReader = IndexReader.Open(directory)
 
-            Dim Doc As New Document
+            Dim Doc As Document
             ' Name must convert to an Integer document number within the index, otherwise CInt or
             ' the reader throws.
             Doc = reader.Document(CInt(nombre))
@@ -204,7 +204,7 @@ Partial Public Class Form1
             End If
 
             If (hacer_busqueda And bbdd = "ep") Then
-                Dim obj As New WebBrowser
+                Dim obj As WebBrowser
                 If tab_elegida = 0 Then
                     crearTabNuevo(Doc.Get("capitulo_num") & ": " & analizar_longitud(Doc.Get("libro")), opciones_busqueda, True)
                     ' The new tab is the last TabPage, and its first control is the browser.
@@ -247,7 +247,7 @@ Partial Public Class Form1
 
             ElseIf (hacer_busqueda And bbdd = "rv") Then
 
-                Dim obj As New WebBrowser
+                Dim obj As WebBrowser
                 If tab_elegida = 0 Then
                     crearTabNuevo(get_libro_rv(Doc.Get("libro")) & " " & Doc.Get("capitulo"), opciones_busqueda, True)
                     obj = TabControl1.Controls.Item(TabControl1.TabPages.Count - 1).controls.Item(0)
@@ -283,7 +283,7 @@ Partial Public Class Form1
                 End If
 
             ElseIf (hacer_busqueda And bbdd = "dba") Then
-                Dim obj As New WebBrowser
+                Dim obj As WebBrowser
                 If tab_elegida = 0 Then
                     ' Dictionary and commentary tabs use the same title form as EP: capitulo_num,
                     ' then the result of analizar_longitud.
@@ -332,7 +332,7 @@ Partial Public Class Form1
                 End If
 
             ElseIf (hacer_busqueda And bbdd = "cba") Then
-                Dim obj As New WebBrowser
+                Dim obj As WebBrowser
                 If tab_elegida = 0 Then
                     crearTabNuevo(Doc.Get("capitulo_num") & ": " & analizar_longitud(Doc.Get("libro")), opciones_busqueda, True)
                     obj = TabControl1.Controls.Item(TabControl1.TabPages.Count - 1).controls.Item(0)

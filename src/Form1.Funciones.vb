@@ -15,7 +15,6 @@ Partial Public Class Form1
 
     Private Sub generar_información(ByVal coleccion As String, ByVal libro As String, ByVal paginas As String, ByVal descripción As String, ByVal imagen As Integer)
         RichTextBox2.Clear()
-        Dim fuente As New Font(RichTextBox2.Font, FontStyle.Bold)
         ' imagen must be a valid index in image_libros.
         PictureBox1.Image = image_libros.Images(imagen)
         ' Backslashes and braces in the values are escaped, so the RTF reads them as text.
@@ -84,7 +83,6 @@ Partial Public Class Form1
 
     Private Sub Btn_comenzar_busqueda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles av_busqueda.Click
         Dim opciones As New opciones_de_busqueda
-        Dim tag As String
         Dim valor As Integer
 
         valor = comprobar_busqueda(av_TextBox.Text)
@@ -112,7 +110,6 @@ Partial Public Class Form1
                 opciones.orden_exacto = 1
             End If
 
-            tag = opciones_busqueda_to_tag(opciones)
             ' The title, with its four trailing spaces, must be identical here and in
             ' crearTabNuevo, or the repeat check never matches.
             sin_repetir = pestaña_repetida("Resultados: " & av_TextBox.Text & "    ", opciones)
@@ -184,7 +181,7 @@ Partial Public Class Form1
         Dim i As Integer = 0
         Dim cont_palabras As Integer = 0
         Dim found As Boolean = False
-        Dim f1, f2 As Integer
+        Dim f1 As Integer
         Dim parrafo As String
         Dim texto As String = texto_enviado
 
@@ -242,7 +239,6 @@ Partial Public Class Form1
             ' When every word is found, the paragraph runs from the first word to the end of the
             ' last word inside the window.
             If cont_palabras = palabras.Length Then
-                f2 = pre_parrafo.IndexOf(palabras(palabras.Length - 1), StringComparison.CurrentCultureIgnoreCase)
                 parrafo = pre_parrafo.Substring(pre_parrafo.IndexOf(palabras(0), StringComparison.CurrentCultureIgnoreCase), pre_parrafo.IndexOf(palabras(palabras.Length - 1), StringComparison.CurrentCultureIgnoreCase) - pre_parrafo.IndexOf(palabras(0), StringComparison.CurrentCultureIgnoreCase) + palabras(palabras.Length - 1).Length)
 
                 'busco la posicion del parrafo en el temp_texto y lo extraigo del texto (con acentos)

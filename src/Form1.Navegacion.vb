@@ -169,7 +169,6 @@ Partial Public Class Form1
         ' The close box is a 14 by 14 area placed 8 pixels right of and 2 pixels below the tab's
         ' top-left corner; a tab rectangle at (40, 0) gives a box from (48, 2) to (62, 16).
         Dim tabLocation As Point = New Point(7, 2)
-        Dim closeImageLocation As Point = New Point(9, 3)
         Dim tc As TabControl = CType(sender, TabControl)
         Dim p As Point = e.Location
         Dim _width As Integer = 8
@@ -202,7 +201,6 @@ Partial Public Class Form1
         ' ahead of it.
         If focus_anterior = focus_actual And TabControl1.SelectedTab.ImageIndex <> 1 Then
             Dim tabLocation As Point = New Point(7, 2)
-            Dim closeImageLocation As Point = New Point(9, 3)
             Dim tc As TabControl = CType(sender, TabControl)
             Dim p As Point = e.Location
             Dim _width As Integer = 8
@@ -229,7 +227,6 @@ Partial Public Class Form1
 
     Private Sub TabControl1_MouseMove(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.MouseMove
         Dim tabLocation As Point = New Point(7, 2)
-        Dim closeImageLocation As Point = New Point(9, 3)
         Dim tc As TabControl = CType(sender, TabControl)
         ' The handler's plain EventArgs carries no mouse location, so the cursor position is
         ' converted to TabControl1 client coordinates.
@@ -242,8 +239,6 @@ Partial Public Class Form1
         actualTabRect.Offset(_width, tabLocation.Y)
         actualTabRect.Width = 14
         actualTabRect.Height = 14
-
-        Dim tp As TabPage = tc.TabPages(tc.SelectedIndex)
 
         ' Shows the hand cursor only over the close box of a closable selected tab.
         If actualTabRect.Contains(p) And TabControl1.SelectedTab.ImageIndex <> 1 Then

@@ -88,7 +88,7 @@ Partial Public Class Form1
             ' The index is opened read-only; this handler only reads one stored document from it.
             Dim reader As IndexReader = IndexReader.Open(directory)
 
-            Dim doc2 As New Document()
+            Dim doc2 As Document
             ' The document number is only meaningful for the same index it was taken from. CInt
             ' throws if the third id part is not numeric.
             doc2 = reader.Document(CInt(resultado(2)))
@@ -134,7 +134,7 @@ Partial Public Class Form1
                 ' <br /> tags.
                 Dim exacto2 As String = Replace(exacto, vbCrLf, "<br />")
 
-                Dim navegador_nuevo As New WebBrowser()
+                Dim navegador_nuevo As WebBrowser
                 ' This relies on the newly created tab being the last tab and holding its
                 ' WebBrowser as its first control.
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
@@ -174,7 +174,7 @@ Partial Public Class Form1
 
                 Dim exacto2 As String = Replace(exacto, vbCrLf, "<br />")
 
-                Dim navegador_nuevo As New WebBrowser()
+                Dim navegador_nuevo As WebBrowser
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
@@ -214,7 +214,7 @@ Partial Public Class Form1
                 exacto2 = exacto2.Replace("#INDEF#", "<table width=""100%"" border=""0"" cellspacing=""0"" cellpadding=""6""><tr><td width=""100%"" bgcolor=""#D9E8F9""><font face =""Calibri"" color=""#284E77"" size=""2"">")
                 exacto2 = exacto2.Replace("#OUTDEF#", "</font></td></tr></table>")
 
-                Dim navegador_nuevo As New WebBrowser()
+                Dim navegador_nuevo As WebBrowser
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()
@@ -254,7 +254,7 @@ Partial Public Class Form1
 
                 Dim exacto2 As String = Replace(exacto, vbCrLf, "<br />")
 
-                Dim navegador_nuevo As New WebBrowser()
+                Dim navegador_nuevo As WebBrowser
                 navegador_nuevo = DirectCast(TabControl1.Controls((TabControl1.TabPages.Count) - 1).Controls(0), WebBrowser)
                 Dim reader2 As New StreamReader(path_header1)
                 Dim html As String = reader2.ReadToEnd()

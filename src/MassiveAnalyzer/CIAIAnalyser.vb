@@ -14,8 +14,6 @@ Namespace MassiveAnalyzer
     Protected Overrides Function CreateComponents(ByVal fieldName As String, ByVal reader As System.IO.TextReader) As TokenStreamComponents
 
       Dim result As TokenStream = New StandardTokenizer(LuceneVersion.LUCENE_48, reader)
-      Dim archivo As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\stop.txt"
-      Dim StopWordsFile As New System.IO.FileInfo(archivo)
       ' This cast only works while result is still the tokenizer, so it must run before any filter
       ' wraps it.
       CType(result, StandardTokenizer).MaxTokenLength = 255
