@@ -93,7 +93,7 @@ Partial Public Class Form1
         Else
             Dim sin_repetir As Boolean = False
 
-            opciones.resultados = 1
+            opciones.resultados = True
             opciones.check_DBA = av_check_DBA.Checked
             opciones.check_CBA = av_check_CBA.Checked
             opciones.check_RV = av_check_RV.Checked
@@ -105,16 +105,16 @@ Partial Public Class Form1
             ' Index 0 stores orden_exacto as False (all words, in any order); any other index
             ' stores True (exact phrase).
             If av_ComboBox.SelectedIndex = 0 Then
-                opciones.orden_exacto = 0
+                opciones.orden_exacto = False
             Else
-                opciones.orden_exacto = 1
+                opciones.orden_exacto = True
             End If
 
             ' The title, with its four trailing spaces, must be identical here and in
             ' crearTabNuevo, or the repeat check never matches.
             sin_repetir = pestaña_repetida("Resultados: " & av_TextBox.Text & "    ", opciones)
             If sin_repetir Then
-                Call crearTabNuevo("Resultados: " & av_TextBox.Text & "    ", opciones, 0)
+                Call crearTabNuevo("Resultados: " & av_TextBox.Text & "    ", opciones, False)
                 ' This relies on crearTabNuevo adding the new tab last, with its display control
                 ' first.
                 Call mostrar_resultados(av_TextBox.Text, TabControl1.Controls(TabControl1.TabPages.Count - 1).Controls(0), TabControl1.TabPages.Count - 1, opciones)
