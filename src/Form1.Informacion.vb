@@ -3,7 +3,7 @@ Imports Lucene.Net.Documents
 Imports Lucene.Net.QueryParsers
 Imports Lucene.Net.Index
 Imports Lucene.Net.Search
-Imports Lucene.Net.Highlight
+Imports Lucene.Net.Search.Highlight
 
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form

@@ -19,7 +19,6 @@ Imports Lucene.Net.Analysis.Ru
 Imports Lucene.Net.Analysis.Shingle
 Imports Lucene.Net.Analysis.Snowball
 Imports Lucene.Net.Analysis.Standard
-Imports Lucene.Net.Analysis.Th
 Imports Lucene.Net.Documents
 Imports Lucene.Net.Index
 Imports Lucene.Net.Store
@@ -31,7 +30,6 @@ Imports Lucene.Net.QueryParsers.Classic
 Imports Lucene.Net.Search
 Imports Lucene.Net.Util
 Imports Lucene.Net.Search.Highlight
-Imports Lucene.Net.Contrib
 Imports Lucene.Net.Analysis.Tokenattributes
 
 

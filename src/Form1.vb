@@ -1,7 +1,7 @@
 Imports Lucene.Net
 Imports Lucene.Net.Analysis
 Imports Lucene.Net.Documents
-Imports Lucene.Net.Highlight
+Imports Lucene.Net.Search.Highlight
 Imports Lucene.Net.Index
 Imports Lucene.Net.QueryParsers
 Imports Lucene.Net.Search
