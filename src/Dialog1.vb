@@ -14,15 +14,15 @@ Imports Lucene.Net.Util
 ''' collection from scratch.
 ''' </summary>
 Public Class Dialog1
-    Dim sPathBase As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\ep.accdb"
+    Dim epPathBase As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\ep.accdb"
     Dim RV60PathBase As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\rv60.accdb"
     Dim ep2PathBase As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\deseado.accdb"
 
     ''' <summary>
     ''' The ST-suffixed folders hold the indexes without stemming; the others hold the stemmed ones.
     ''' </summary>
-    Dim lucenePath1 As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\epXdata"
-    Dim lucenePath_standard As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\epXdataST"
+    Dim lucenePath_ep As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\epXdata"
+    Dim lucenePath_ep_standard As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\epXdataST"
 
     Dim lucenePath_rv As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\rvXdata"
     Dim lucenePath_rv_standard As String = "C:\Documents and Settings\Elvinix\Mis documentos\Visual Studio 2010\Projects\BCA 2011\BCA 2011\dat\rvXdataST"
@@ -64,7 +64,7 @@ Public Class Dialog1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim db As New ADODB.Connection
         Dim rs As New ADODB.Recordset
-        db.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & sPathBase & ";Persist Security Info=False;;"
+        db.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & epPathBase & ";Persist Security Info=False;;"
         db.Open()
 
         rs.Open("SELECT * From libros", db)
@@ -74,13 +74,13 @@ Public Class Dialog1
         Dim writer As IndexWriter
         Dim analyzer As MassiveAnalyzer.CIAIAnalyser
 
-        lucene_dir = New DirectoryInfo(lucenePath_standard)
+        lucene_dir = New DirectoryInfo(lucenePath_ep_standard)
         index_dir = Store.FSDirectory.Open(lucene_dir)
 
        analyzer= New MassiveAnalyzer.CIAIAnalyser
 
         ' OpenMode.CREATE deletes any existing index in this folder. Button3
-        ' also rebuilds epXdataST (lucenePath_standard), so whichever runs last decides its
+        ' also rebuilds epXdataST (lucenePath_ep_standard), so whichever runs last decides its
         ' contents.
         writer = New IndexWriter(index_dir, New IndexWriterConfig(LuceneVersion.LUCENE_48, analyzer) With {.OpenMode = OpenMode.CREATE})
 
@@ -227,7 +227,7 @@ Public Class Dialog1
     ''' Access database, with the same title and text cleanup in each range.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim lucene_dir As DirectoryInfo = New DirectoryInfo(lucenePath1)
+        Dim lucene_dir As DirectoryInfo = New DirectoryInfo(lucenePath_ep)
         Dim index_dir As Store.Directory = Store.FSDirectory.Open(lucene_dir)
         Dim analyzer As SnowballAnalyzer
         Dim writer As IndexWriter
@@ -254,7 +254,7 @@ Public Class Dialog1
 
         ' This is the same folder Button1 writes to. Both recreate it, so the later run replaces
         ' the earlier index.
-        lucene_dir2 = New DirectoryInfo(lucenePath_standard)
+        lucene_dir2 = New DirectoryInfo(lucenePath_ep_standard)
         index_dir_localhost = Store.FSDirectory.Open(lucene_dir2)
 
         Dim analyzer_standard As MassiveAnalyzer.CIAIAnalyser
