@@ -146,9 +146,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Loads a document only when the selected node has no descendants. A tab_elegida of 0 opens a
     ''' new tab; any other value rewrites the selected tab. The leaf count comes from
-    ''' TreeView1.SelectedNode, not e, so e must be the selected node.
+    ''' TreeView1.SelectedNode, not nodo, so nodo must be the selected node.
     ''' </summary>
-    Private Sub childnode_to_webbrowser(ByVal e As System.Windows.Forms.TreeNode, ByVal tab_elegida As Integer)
+    Private Sub childnode_to_webbrowser(ByVal nodo As System.Windows.Forms.TreeNode, ByVal tab_elegida As Integer)
 
         Dim elementos_en_nodo_actual As Integer
         elementos_en_nodo_actual = TreeView1.SelectedNode.GetNodeCount(True)
@@ -156,9 +156,9 @@ Partial Public Class Form1
 
         If elementos_en_nodo_actual = 0 Then 'Como el elemento del arbol es el ultimo en su rama, procedemos a cargarlo leyendo el nombre del nodo que tenemos actualmente y por el número buscamos el documento que lo contiene
 
-            Dim nombre As String = e.Name
+            Dim nombre As String = nodo.Name
             Dim lucenePath As String
-            Dim bbdd As String = e.Tag
+            Dim bbdd As String = nodo.Tag
 
             If bbdd = "ep" Then
                 lucenePath = lucenePath_EP

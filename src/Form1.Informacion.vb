@@ -8,7 +8,7 @@ Imports Lucene.Net.Search.Highlight
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
 
-#Region "Variables Privadas"
+#Region "Panel de información"
 	
 	''' <summary>
 	''' Actualiza el panel informativo según las selecciones del usuario

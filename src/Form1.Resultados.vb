@@ -281,11 +281,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub acciones_webbrowser_dinamico(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
-        Dim doc As WebBrowser = DirectCast(sender, WebBrowser)
+        Dim navegador As WebBrowser = DirectCast(sender, WebBrowser)
         ' These handlers are attached to the document that just finished loading, so every page
         ' shown in the browser receives click and mouse-move events.
-        AddHandler doc.Document.Click, AddressOf acciones_webbrowser_dinamico_click
-        AddHandler doc.Document.MouseMove, AddressOf webbrowser_mousemove
+        AddHandler navegador.Document.Click, AddressOf acciones_webbrowser_dinamico_click
+        AddHandler navegador.Document.MouseMove, AddressOf webbrowser_mousemove
 
         actualizar_tree()
         deshabilitar_botones()
