@@ -81,7 +81,7 @@ Partial Public Class Form1
                 If coleccion.text = bbdd_a_buscar Then
                     Dim libro As Object
                     For Each libro In coleccion.nodes
-                        ' Chapter text is compared ignoring case.
+                        ' Book text is compared ignoring case.
                         If String.Compare(libro.text, nombre_libro_a_buscar, True) = 0 Then
                             TreeView1.Select()
                             TreeView1.Nodes.Item(coleccion.index).expand()
