@@ -56,6 +56,7 @@ Partial Public Class Form1
         ' Moves to the next sibling at the same tree level, so navigation stays within the current
         ' node's parent.
         Dim next_node As TreeNode = TreeView1.SelectedNode.NextNode
+        If next_node Is Nothing Then Exit Sub
         childnode_to_webbrowser(next_node, 1)
         ' The chapter is opened before the selection moves, and deshabilitar_botones runs last,
         ' when SelectedNode already points to the new node.
@@ -74,6 +75,7 @@ Partial Public Class Form1
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         ' Mirror of the next-chapter step, using the previous sibling.
         Dim prev_node As TreeNode = TreeView1.SelectedNode.PrevNode
+        If prev_node Is Nothing Then Exit Sub
         childnode_to_webbrowser(prev_node, 1)
         TreeView1.SelectedNode = prev_node
         deshabilitar_botones()
