@@ -47,10 +47,12 @@ Public Class LecturaTests
         ' The buttons step from the tree's selection, which a click moves: with no sibling that way they do nothing.
         Assert.True(f.ToolStripButton3.Enabled And f.ToolStripButton4.Enabled)
         Dim libro = f.TreeView1.SelectedNode.Parent
+        Dim pestaña = f.TabControl1.SelectedTab
         f.TreeView1.SelectedNode = libro.LastNode
         f.ToolStripButton4.PerformClick()
         f.TreeView1.SelectedNode = libro.FirstNode
         f.ToolStripButton3.PerformClick()
+        Assert.Same(pestaña, f.TabControl1.SelectedTab)
         Assert.Equal("2: EL CAMINO A CRISTO", f.TabControl1.SelectedTab.Text)
         Assert.Contains("diálogo del alma con Dios", Pagina(f))
         f.Close()
